@@ -6,10 +6,10 @@ Partial Public Class Tablero
     Private Property InitialLocation As Point
     Private Property Percent As Integer
 
-    Public Property Spread As String
-    Protected Friend Property DeckOfCardsName As String
-    Protected Friend Property DeckOfCardsNumber As Integer
-    Public Property SpreadPositionsNumber As Integer
+    Public Property Spread As String = "CRUZ CELTA"
+    Protected Friend Property DeckOfCardsName As String = "LUDUS TRIUMPHORUM"
+    Protected Friend Property DeckOfCardsNumber As Integer = 22
+    Public Property SpreadPositionsNumber As Integer = 10
     Public Property CurrentCard As PictureBox
 
     Protected Friend Property Mode As Modes

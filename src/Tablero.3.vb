@@ -4,7 +4,6 @@ Partial Public Class Tablero
     Inherits System.Windows.Forms.Form
 
     Private Const BaseSpeed As Integer = 6004   'My speed
-    Private PosX, PosY As Integer   'Las coordenadas donde está el ratón
 
     ''' <summary>
     ''' Get a DataTable from a SQL statement

@@ -7,14 +7,6 @@ Imports System.IO
 Partial Public Class Tablero
     Inherits System.Windows.Forms.Form
 
-#Region "PROPIEDADES TABLERO"
-    Public Property Spread As String
-    Protected Friend Property DeckOfCardsNumber As Integer
-    Public Property CurrentCard As PictureBox
-    Private Property IsMenuCollapse As Boolean
-    Protected Friend Property Mode As Modes
-
-#End Region
 
 #Region "FUNCIONES GENERALES"
 

@@ -107,13 +107,8 @@ Partial Public Class Tablero
     ''' </summary>
     Protected [File] As String = My.Computer.FileSystem.SpecialDirectories.Temp & "\tablet.ltx"
     'Propiedades
-    Dim _Spread As String = "CRUZ CELTA",
-        _DeckOfCardsName As String = "LUDUS TRIUMPHORUM"
-    Dim _DeckOfCardsNumber As Integer = 22,
-    _SpreadPositionsNumber As Integer = 10
     Dim _mode As Modes = Modes.Run
     Dim MenuMark() As Integer
-    Dim _IsMenuCollapse As Boolean = False
 
     ''' <summary>
     ''' Field initializers, including the WMI query above, run before this call, so the controls do
