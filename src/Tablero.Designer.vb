@@ -70,7 +70,6 @@ Partial Class Tablero
         '
         'ToolTip1
         '
-        Me.ToolTip1.BackColor = System.Drawing.Color.Transparent
         Me.ToolTip1.ForeColor = System.Drawing.Color.DarkOrange
         Me.ToolTip1.IsBalloon = True
         Me.ToolTip1.ShowAlways = True
