@@ -242,6 +242,7 @@ Module Common
             Buffer = Nothing
 
             If My.Computer.FileSystem.FileExists(sfile) Then
+                Buffer = My.Computer.FileSystem.ReadAllText(sfile) : Load()
                 Dim LocDate As Date = My.Computer.FileSystem.GetFileInfo(sfile).LastWriteTime
 
                 ' If the FTP query fails, ServerDateFile returns Date.MinValue, which is older
@@ -258,7 +259,7 @@ Module Common
                 myWebClient.UseDefaultCredentials = False
                 AddHandler myWebClient.DownloadFileCompleted, AddressOf DownLoadFinish
                 ' The download is asynchronous, so the constructor returns while the properties
-                ' still hold the built-in defaults. They change only when DownLoadFinish runs
+                ' still hold the local cfg's values or the built-in defaults. They change only when DownLoadFinish runs
                 ' Load. UserState carries the bare file name that DownLoadFinish reads.
                 myWebClient.DownloadFileAsync(New Uri(String.Format("{0}/{1}/{2}", _WebSite, _CfgFolder, sfile)), My.Computer.FileSystem.CombinePath(My.Application.Info.DirectoryPath, sfile), sfile)
             End Using
