@@ -1,0 +1,12 @@
+' Stand-in for the Windows shell's "open" behind Process.Start(FileName) in Common.RunOpen: Mono on
+' Linux never runs the desktop's opener for a URL, document or folder, so it is handed to xdg-open
+' (stubs/bin/xdg-open where the start command runs the program) here.
+Friend Class Process
+    Inherits System.Diagnostics.Process
+
+    Friend Overloads Shared Function Start(fileName As String) As Process
+        Dim p As New Process With {.StartInfo = New ProcessStartInfo("xdg-open", """" & fileName & """") With {.UseShellExecute = False}}
+        p.Start()
+        Return p
+    End Function
+End Class
