@@ -97,8 +97,9 @@ Partial Public Class Tablero
         Static rnd As New Random
 
         ' The history restarts once Total values have been drawn, or when Total differs from the
-        ' previous call, e.g. after switching to a spread of another size.
-        If (ArrayCount(Cards) >= Total) Or Not (Previous = Total) Then
+        ' previous call, e.g. after switching to a spread of another size, or with the first
+        ' position of a new deal, which Position holds.
+        If (ArrayCount(Cards) >= Total) Or Not (Previous = Total) Or Position = 0 Then
             ReDim Cards(-1)
         End If
 

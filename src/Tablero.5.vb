@@ -236,7 +236,9 @@ Partial Public Class Tablero
                 End If
                 ImgTmp.Dispose()
             Else
-                ' If the deck has no table, the built-in deck is used instead.
+                ' If the deck has no table, the built-in deck is used instead, with its 22 cards,
+                ' so that a card past them is scaled into them.
+                DeckOfCardsNumber = 22
                 Img = GetCardImage("LUDUS TRIUMPHORUM", CardNumber)
             End If
         Else

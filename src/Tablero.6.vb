@@ -151,8 +151,9 @@ Partial Public Class Tablero
             f = New Font(family, size, style)
             family.Dispose()
         Else
-            ' Only the first family in the collection is used.
-            f = New Font(Pfc.Families(0), size, style)
+            ' Only the first family in the collection is used. It is named rather than passed:
+            ' Mono's libgdiplus cannot measure a font of a private collection (FontFamilyNotFound).
+            f = New Font(Pfc.Families(0).Name, size, style)
         End If
 
         Return f

@@ -1,0 +1,181 @@
+Imports System.Reflection
+
+''' <summary>Dealing a spread, choosing a deck and showing the cards, on the program's default board (its forms reach each other through My.Forms) over a database built from src/Database's scripts.</summary>
+Public Class DealTests
+    Implements IDisposable
+
+    Private Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+    Private ReadOnly DataFolder As String = Path.Combine(Path.GetTempPath(), "tarot-deal-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly Forms As Object = GetType(Tablero).Assembly.GetType("Tarot_3.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+    Private ReadOnly Board As Tablero
+
+    Public Sub New()
+        Dim Repo As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        Do Until File.Exists(Path.Combine(Repo.FullName, "src", "Database", "build.sh"))
+            Repo = Repo.Parent
+        Loop
+        Using Build = Process.Start(New ProcessStartInfo("sh", $"""{Path.Combine(Repo.FullName, "src", "Database", "build.sh")}"" ""{DataFolder}""") With {.UseShellExecute = False})
+            Build.WaitForExit()
+            Assert.Equal(0, Build.ExitCode)
+        End Using
+        AppDomain.CurrentDomain.SetData("DataDirectory", DataFolder)
+        ' The language the board's Load sets first (the database of es-ES is TAROT.mdb).
+        Language.LastCulture = New Globalization.CultureInfo("es-ES")
+        Language.LastConnectionString = Language.DefaultConnectionString
+        With Global.Tarot_3.My.MySettings.Default
+            .StackShow = False
+            .Effect = False
+            .InterpretationWindow = True
+        End With
+        Board = Forms.Tablero
+        ' The board's font, as its Load takes it when the system has none of that name.
+        GetType(Tablero).GetMethod("LoadFont", Hidden).Invoke(Board, {Global.Tarot_3.My.Resources.Papyrus})
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Forms.Reading = Nothing
+        Forms.Tablero = Nothing
+        Directory.Delete(DataFolder, True)
+    End Sub
+
+    Private Function Cards() As PictureBox()
+        Return CType(GetType(Tablero).GetField("ImgCards", Hidden).GetValue(Board), PictureBox())
+    End Function
+
+    ''' <summary>The "same spread" button: the Spread button's path once Selection has given the spread.</summary>
+    Private Sub DealSpread(Name As String)
+        Board.Spread = Name
+        GetType(Tablero).GetMethod("BtnSameSpread_Click", Hidden).Invoke(Board, {Board.BtnSameSpread, EventArgs.Empty})
+    End Sub
+
+    ''' <summary>A left click on a position of the board.</summary>
+    Private Shared Sub Click(Card As Control, Optional Button As MouseButtons = MouseButtons.Left)
+        GetType(Control).GetMethod("OnMouseUp", Hidden).Invoke(Card, {New MouseEventArgs(Button, 1, 0, 0, 0)})
+    End Sub
+
+    <Fact>
+    Public Sub SpreadIsLaidOutDealtAndReadThenDealtAgain()
+        DealSpread("TRES CARTAS")
+        Dim Laid = Cards()
+        Assert.Equal(3, Laid.Length)
+        ' Laid out from the table's X and Y (400, 600, 800 on one row), then centred as a whole.
+        Assert.Equal({0, 200, 400}, Laid.Select(Function(c) c.Left - Laid(0).Left))
+        Assert.All(Laid, Sub(c) Assert.Equal(Laid(0).Top, c.Top))
+        Assert.All(Laid, Sub(c) Assert.Equal(-1, CInt(c.Tag)))
+
+        Dim Deck = Board.GetDataTable("CLUDUS TRIUMPHORUM")
+        Dim Reading = CType(Forms.Reading, Reading)
+        ' The board is not on screen here, so the panel's form is loaded as the screen would load it.
+        GetType(Form).GetMethod("OnLoad", Hidden).Invoke(Reading, {EventArgs.Empty})
+        For Each Card In Laid
+            Click(Card)
+            Assert.InRange(CInt(Card.Tag), 0, 21)
+            Assert.NotNull(Card.Image)
+            Assert.Same(Card, Board.CurrentCard)
+            ' The Reading panel stands on the position's row and the card's row (its boxes are bound to them).
+            Assert.Equal(CStr(Board.GetDataTable("TTRES CARTAS").Rows(CInt(Card.Name) - 1)("REPRESENTA")), CStr(Reading.TiradaBindingSource.Current("REPRESENTA")))
+            Dim Row = Deck.Select("ID = " & (CInt(Card.Tag) + 2))(0)
+            Assert.Equal(CStr(Row("ARCANO")), CStr(Reading.CartaBindingSource.Current("ARCANO")))
+            Assert.Equal(CStr(Row("SIGNIFICADO")), CStr(Reading.CartaBindingSource.Current("SIGNIFICADO")))
+        Next
+        Dim Dealt = Laid.Select(Function(c) CInt(c.Tag)).ToArray()
+        Assert.Equal(3, Dealt.Distinct().Count)
+
+        ' A click once every position holds a card changes nothing.
+        Click(Laid(0))
+        Assert.Equal(Dealt, Laid.Select(Function(c) CInt(c.Tag)))
+
+        DealSpread("TRES CARTAS")
+        Assert.Equal(3, Cards().Length)
+        Assert.All(Cards(), Sub(c) Assert.Equal(-1, CInt(c.Tag)))
+        Assert.All(Laid, Sub(c) Assert.True(c.IsDisposed))
+    End Sub
+
+    <Fact>
+    Public Sub ADealNeverRepeatsACardWithinASpread()
+        For Round = 1 To 30
+            ' A spread left after its first card, then the same spread dealt in full.
+            DealSpread("TRES CARTAS")
+            Click(Cards()(0))
+            DealSpread("TRES CARTAS")
+            For Each Card In Cards()
+                Click(Card)
+            Next
+            Assert.Equal(3, Cards().Select(Function(c) CInt(c.Tag)).Distinct().Count)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub ChosenDeckReplacesTheCardsAndAMissingOneFallsBack()
+        ' A user deck, as Import makes it: the built-in deck's table under another name with its own pictures.
+        Dim Picture As New Bitmap(6, 9)
+        Using G = Graphics.FromImage(Picture)
+            G.Clear(Color.Red)
+        End Using
+        Dim UserDeck = Board.GetDataTable("CLUDUS TRIUMPHORUM")
+        UserDeck.TableName = "CMI BARAJA"
+        For Each Row As DataRow In UserDeck.Rows
+            Row("IMAGEN") = Common.ConvertToByteArray(Picture)
+        Next
+        Assert.True(Board.SqlCreateTable(UserDeck))
+        Assert.True(Board.SqlInsertRows(UserDeck, UserDeck.Rows))
+
+        DealSpread("TRES CARTAS")
+        Click(Cards()(0))
+        Board.ChangeCardsDeck("mi baraja")
+        Assert.Equal("MI BARAJA", Board.DeckOfCardsName)
+        Assert.Equal(22, Board.DeckOfCardsNumber)
+        Assert.Equal(Color.Red.ToArgb, CType(Board.PbMonton.Image, Bitmap).GetPixel(3, 4).ToArgb)
+        Assert.Equal(Color.Red.ToArgb, CType(Cards()(0).Image, Bitmap).GetPixel(3, 4).ToArgb)
+        Assert.Equal("MI BARAJA", Global.Tarot_3.My.MySettings.Default.DeckOfCard)
+
+        ' The deck's table is gone: the built-in deck takes its place, pile and dealt card alike.
+        Assert.True(Board.SqlExecute(Language.LastConnectionString, "DROP TABLE [CMI BARAJA]"))
+        Board.ChangeCardsDeck("MI BARAJA")
+        Assert.Equal("LUDUS TRIUMPHORUM", Board.DeckOfCardsName)
+        Assert.Equal(22, Board.DeckOfCardsNumber)
+        Assert.NotEqual(Color.Red.ToArgb, CType(Board.PbMonton.Image, Bitmap).GetPixel(3, 4).ToArgb)
+        Assert.NotEqual(Color.Red.ToArgb, CType(Cards()(0).Image, Bitmap).GetPixel(3, 4).ToArgb)
+    End Sub
+
+    <Fact>
+    Public Sub ShowModeBrowsesAndSearchesTheDeck()
+        ' As the Show cards button does, without its modal window.
+        Board.Mode = Tablero.Modes.Show
+        Dim Reading = CType(Forms.Reading, Reading)
+        Reading.Show()
+        Assert.True(Reading.TxtSearch.Visible)
+        Assert.Equal("REVERSO", Reading.LblArcano2.Text)
+
+        Reading.CartaBindingNavigator.MoveNextItem.PerformClick()
+        Assert.Equal("EL LOCO", Reading.LblArcano2.Text)
+        Assert.Equal("Comienzo, libertad, impulso.", Reading.TxtSignificado.Text)
+
+        Reading.TxtSearch.Text = "luna"
+        Assert.Equal("LA LUNA", Reading.LblArcano2.Text)
+        ' A text that no card holds leaves the card shown.
+        Reading.TxtSearch.Text = "xyz"
+        Assert.Equal("LA LUNA", Reading.LblArcano2.Text)
+        Reading.Close()
+    End Sub
+
+    <Fact>
+    Public Sub CardLocationScalesBothWays()
+        ' Positions are stored for 1280x1024: on a screen 20 % smaller they are laid 20 % nearer, and saved 20 % farther.
+        GetType(Tablero).GetProperty("Percent", Hidden).SetValue(Board, 20)
+        Dim Locate = GetType(Tablero).GetMethod("CardLocation", Hidden)
+        Assert.Equal(New Point(400, 320), Locate.Invoke(Board, {500, 400, False}))
+        Assert.Equal(New Point(600, 480), Locate.Invoke(Board, {500, 400, True}))
+    End Sub
+
+    <Fact>
+    Public Sub CardOfALargerDeckFallsBackToTheBuiltInDeck()
+        ' Card 77 of a 78-card deck whose table is gone comes from the built-in deck, scaled into its 22 cards.
+        Board.DeckOfCardsName = "NO SUCH DECK"
+        Board.DeckOfCardsNumber = 78
+        Dim Card = Board.GetCardImage("NO SUCH DECK", 77)
+        Assert.NotNull(Card)
+        Assert.Equal(22, Board.DeckOfCardsNumber)
+    End Sub
+
+End Class
