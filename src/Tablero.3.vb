@@ -53,8 +53,8 @@ Partial Public Class Tablero
             StatusMessage(My.Resources.Text.FORM_CLOSED_BACKUP)
             Dim File As String = GetAppPath(Language.GetDataBaseName(Nothing)), FileBackup As String = File.Replace(".mdb", ".bkp")
             With My.Computer.FileSystem
-                If (.FileExists(FileBackup) And .FileExists(File)) Then
-                    .DeleteFile(FileBackup)
+                If .FileExists(File) Then
+                    If .FileExists(FileBackup) Then .DeleteFile(FileBackup)
                     .CopyFile(File, FileBackup)
                 End If
             End With
@@ -147,6 +147,7 @@ Partial Public Class Tablero
                                 If .DirectoryExists(Path & "Download") Then
                                     .DeleteDirectory(Path & "Download", FileIO.DeleteDirectoryOption.DeleteAllContents)
                                 End If
+                                .CreateDirectory(Path & "Download") ' Mono's DownloadFile does not make the folder of a "\" path
                                 TabletClear()
                                 StatusMessage(My.Resources.Text.STATUS_DONWLOADING)
                                 With My.Computer.Network
@@ -198,6 +199,8 @@ Partial Public Class Tablero
             AppDomain.CurrentDomain.SetData("DataDirectory", Path)
             My.Settings.Reload()
             If My.Settings.Language = Nothing Then My.Settings.Language = "es-ES"
+            ' Mono saves a setting never set as an empty value, which reads back as Color.Empty.
+            If My.Settings.BackColor.IsEmpty Then My.Settings.BackColor = Color.Transparent
             DeckOfCardsName = My.Settings.DeckOfCard.ToUpper
             ChangeLanguage(My.Settings.Language)
             If Not IsInstalledFont("Papyrus") Then LoadFont(My.Resources.Papyrus)

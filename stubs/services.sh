@@ -2,7 +2,8 @@
 # Stand-ins for the program's web site, FTP server and mail server (addresses in stubs/tarot3.cfg).
 # Sets up the site folder (the cfg, the help page, each culture's database as a split zip in three
 # parts, built from src/Database), a certificate Mono trusts for STARTTLS, then starts on 127.0.0.1:
-# Python's http.server (8080, the site), pyftpdlib (2121, root holding public_html = the site) and
+# Python's http.server (8080, the site), pyftpdlib (2121, root holding public_html = the site; 2122,
+# the same root for an anonymous login, as Publish's anonymous option uses) and
 # stubs/smtp.py (25). Runtime files go to $TAROT3_STATE (default ~/.tarot3-standins).
 # A stand-in already listening is not started again.
 # Usage: services.sh [FOLDER...]   also puts the cfg in each FOLDER (the program's working folders).
@@ -51,8 +52,9 @@ fi
 up 8080 || setsid -f "$PY" -m http.server 8080 --bind 127.0.0.1 --directory "$SITE" >>"$STATE/log/http.log" 2>&1
 up 2121 || setsid -f "$PY" -m pyftpdlib -i 127.0.0.1 -p 2121 -w -d "$STATE/ftp" \
     -u "$(val FtpUserName)" -P "$(val FtpPassword)" >>"$STATE/log/ftp.log" 2>&1
+up 2122 || setsid -f "$PY" -m pyftpdlib -i 127.0.0.1 -p 2122 -w -d "$STATE/ftp" >>"$STATE/log/ftp-anonymous.log" 2>&1
 up 25 || setsid -f "$PY" "$HERE/smtp.py" 127.0.0.1 25 "$STATE/smtp.crt" "$STATE/smtp.key" "$STATE/mail" \
     "$(val EmailUserName)" "$(val EmailPassword)" >>"$STATE/log/smtp.log" 2>&1
-for i in $(seq 50); do up 8080 && up 2121 && up 25 && exit 0; sleep 0.2; done
+for i in $(seq 50); do up 8080 && up 2121 && up 2122 && up 25 && exit 0; sleep 0.2; done
 echo "services.sh: a stand-in did not start (logs in $STATE/log)" >&2
 exit 1
