@@ -8,8 +8,9 @@ Public Class Horoscope
     Private Shared ReadOnly Starts As Integer() = {321, 420, 521, 621, 723, 823, 923, 1023, 1122, 1222, 120, 219}
     Private Shared ReadOnly Elements As String() = {"Fuego", "Tierra", "Aire", "Agua"}
     Private Shared ReadOnly Planets As String() = {"Marte", "Venus", "Mercurio", "Luna", "Sol", "Mercurio", "Venus", "Marte", "Júpiter", "Saturno", "Saturno", "Júpiter"}
-    ' Attribution of each major arcanum: a sign, a planet or an element.
-    Private Shared ReadOnly Trumps As String() = {"Aire", "Mercurio", "Luna", "Venus", "Aries", "Tauro", "Géminis", "Cáncer", "Leo", "Virgo", "Júpiter", "Libra", "Agua", "Escorpio", "Sagitario", "Capricornio", "Marte", "Acuario", "Piscis", "Sol", "Fuego", "Saturno"}
+    ' Attribution of each major arcanum: a sign, a planet or an element. The deck numbers Justice 8
+    ' and Strength 11, so Libra and Leo stand at those places.
+    Private Shared ReadOnly Trumps As String() = {"Aire", "Mercurio", "Luna", "Venus", "Aries", "Tauro", "Géminis", "Cáncer", "Libra", "Virgo", "Júpiter", "Leo", "Agua", "Escorpio", "Sagitario", "Capricornio", "Marte", "Acuario", "Piscis", "Sol", "Fuego", "Saturno"}
 
     ''' <summary>Sign, element and ruling planet of the date.</summary>
     Public Function Sign(Day As Date) As String()

@@ -174,6 +174,7 @@ Public Class Reading
         LblSign2.Left = PbCard.Right + (PbCard.Left - LblSign.Right)
         LblSign2.Anchor = LblSign.Anchor
 
+        TxtSearch.TextBox.MinimumSize = TxtSearch.Size ' Mono sizes a ToolStripTextBox by its text, not by its Size
         TxtSearch.Visible = True
         BtnSearch.Visible = True
 

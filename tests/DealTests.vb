@@ -145,6 +145,8 @@ Public Class DealTests
         Dim Reading = CType(Forms.Reading, Reading)
         Reading.Show()
         Assert.True(Reading.TxtSearch.Visible)
+        ' Wide enough to type into (Mono sizes a ToolStripTextBox by its text).
+        Assert.NotEqual(0, Reading.TxtSearch.Width)
         Assert.Equal("REVERSO", Reading.LblArcano2.Text)
 
         Reading.CartaBindingNavigator.MoveNextItem.PerformClick()
