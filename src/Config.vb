@@ -82,7 +82,7 @@ Public Class Config
             With ChkLstLanguage
                 SaveIndex = e.Index
                 .SetItemChecked(e.Index, True)
-                SelectCi = ExtractLanguageCode(.SelectedItem)
+                SelectCi = ExtractLanguageCode(.Items(e.Index))
                 Me.BtnApply.Enabled = IsChange()
             End With
         End If

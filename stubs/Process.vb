@@ -5,6 +5,8 @@ Friend Class Process
     Inherits System.Diagnostics.Process
 
     Friend Overloads Shared Function Start(fileName As String) As Process
+        ' The Windows shell takes "\" in a path (Folder passes MyDocuments & "\" & product), Linux "/".
+        If Not fileName.Contains("://") Then fileName = fileName.Replace("\", "/")
         Dim p As New Process With {.StartInfo = New ProcessStartInfo("xdg-open", """" & fileName & """") With {.UseShellExecute = False}}
         p.Start()
         Return p

@@ -1,0 +1,28 @@
+''' <summary>Helpers shared by the tests.</summary>
+Friend Module TestData
+
+    ''' <summary>
+    ''' A new folder holding the program's databases built by src/Database/build.sh, made the data folder
+    ''' (|DataDirectory|) with the default database name.
+    ''' </summary>
+    Friend Function NewDataFolder() As String
+        Dim Folder = Path.Combine(Path.GetTempPath(), "tarot-data-" & Guid.NewGuid().ToString("N"))
+        Using Build = Process.Start(New ProcessStartInfo("sh", $"""{Path.Combine(RepoFolder(), "src", "Database", "build.sh")}"" ""{Folder}""") With {.UseShellExecute = False})
+            Build.WaitForExit()
+            Assert.Equal(0, Build.ExitCode)
+        End Using
+        AppDomain.CurrentDomain.SetData("DataDirectory", Folder)
+        Language.LastConnectionString = Language.DefaultConnectionString
+        Return Folder
+    End Function
+
+    ''' <summary>The repository's folder.</summary>
+    Friend Function RepoFolder() As String
+        Dim Repo As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        Do Until File.Exists(Path.Combine(Repo.FullName, "src", "Database", "build.sh"))
+            Repo = Repo.Parent
+        Loop
+        Return Repo.FullName
+    End Function
+
+End Module
