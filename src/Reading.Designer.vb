@@ -132,7 +132,7 @@ Partial Class Reading
         resources.ApplyResources(Me.TxtExplicacion, "TxtExplicacion")
         Me.TxtExplicacion.BackColor = System.Drawing.SystemColors.WindowText
         Me.TxtExplicacion.BorderStyle = System.Windows.Forms.BorderStyle.None
-        Me.TxtExplicacion.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.TiradaBindingSource, "EXPLICACION", True))
+        Me.TxtExplicacion.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.TiradaBindingSource, "EXPLICACION", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.TxtExplicacion.ForeColor = System.Drawing.Color.Cyan
         Me.TxtExplicacion.Name = "TxtExplicacion"
         Me.TxtExplicacion.ReadOnly = True
@@ -308,7 +308,7 @@ Partial Class Reading
         resources.ApplyResources(Me.TxtRepresenta, "TxtRepresenta")
         Me.TxtRepresenta.BackColor = System.Drawing.Color.Black
         Me.TxtRepresenta.BorderStyle = System.Windows.Forms.BorderStyle.None
-        Me.TxtRepresenta.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.TiradaBindingSource, "REPRESENTA", True))
+        Me.TxtRepresenta.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.TiradaBindingSource, "REPRESENTA", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.TxtRepresenta.ForeColor = System.Drawing.Color.MediumSeaGreen
         Me.TxtRepresenta.Name = "TxtRepresenta"
         Me.TxtRepresenta.ReadOnly = True
