@@ -4,19 +4,10 @@ Imports System.Drawing.Imaging
 Public Class DatabaseTests
     Implements IDisposable
 
-    Private ReadOnly DataFolder As String = Path.Combine(Path.GetTempPath(), "tarot-db-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly DataFolder As String = TestData.NewDataFolder()
     Private ReadOnly Board As Tablero
 
     Public Sub New()
-        Dim Repo As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        Do Until File.Exists(Path.Combine(Repo.FullName, "src", "Database", "build.sh"))
-            Repo = Repo.Parent
-        Loop
-        Using Build = Process.Start(New ProcessStartInfo("sh", $"""{Path.Combine(Repo.FullName, "src", "Database", "build.sh")}"" ""{DataFolder}""") With {.UseShellExecute = False})
-            Build.WaitForExit()
-            Assert.Equal(0, Build.ExitCode)
-        End Using
-        AppDomain.CurrentDomain.SetData("DataDirectory", DataFolder)
         Language.LastConnectionString = Language.DefaultConnectionString
         Board = New Tablero()
     End Sub

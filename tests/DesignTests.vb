@@ -6,19 +6,11 @@ Public Class DesignTests
     Implements IDisposable
 
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
-    Private ReadOnly DataFolder As String = Path.Combine(Path.GetTempPath(), "tarot-design-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly DataFolder As String = TestData.NewDataFolder()
     Private ReadOnly Forms As Object = GetType(Tablero).Assembly.GetType("Tarot_3.My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
     Private ReadOnly Board As Tablero
 
     Public Sub New()
-        Dim Repo As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        Do Until File.Exists(Path.Combine(Repo.FullName, "src", "Database", "build.sh"))
-            Repo = Repo.Parent
-        Loop
-        Using Build = Process.Start(New ProcessStartInfo("sh", $"""{Path.Combine(Repo.FullName, "src", "Database", "build.sh")}"" ""{DataFolder}""") With {.UseShellExecute = False})
-            Build.WaitForExit()
-        End Using
-        AppDomain.CurrentDomain.SetData("DataDirectory", DataFolder)
         Language.LastCulture = New Globalization.CultureInfo("es-ES")
         Language.LastConnectionString = Language.DefaultConnectionString
         Global.Tarot_3.My.MySettings.Default.InterpretationWindow = False

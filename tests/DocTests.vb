@@ -13,16 +13,7 @@ Public Class DocTests
     <Fact>
     Public Sub WordFileHoldsTheDealtReading()
         ' The program's database, built from src/Database's scripts in a folder of its own.
-        Dim folder = Path.Combine(Path.GetTempPath(), "tarot-doc-" & Guid.NewGuid().ToString("N"))
-        Dim repo As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        Do Until File.Exists(Path.Combine(repo.FullName, "src", "Database", "build.sh"))
-            repo = repo.Parent
-        Loop
-        Using build = Process.Start(New ProcessStartInfo("sh", $"""{Path.Combine(repo.FullName, "src", "Database", "build.sh")}"" ""{folder}""") With {.UseShellExecute = False})
-            build.WaitForExit()
-            Assert.Equal(0, build.ExitCode)
-        End Using
-        AppDomain.CurrentDomain.SetData("DataDirectory", folder)
+        Dim folder = TestData.NewDataFolder()
         Language.LastConnectionString = Language.DefaultConnectionString
         Global.Tarot_3.My.MySettings.Default.InterpretationWindow = False
         Dim board As New Tablero()

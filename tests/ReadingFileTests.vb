@@ -5,19 +5,10 @@ Public Class ReadingFileTests
     Implements IDisposable
 
     Private Const Flags = BindingFlags.NonPublic Or BindingFlags.Instance
-    Private ReadOnly DataFolder As String = Path.Combine(Path.GetTempPath(), "tarot-reading-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly DataFolder As String = TestData.NewDataFolder()
     Private ReadOnly Boards As New List(Of Tablero)
 
     Public Sub New()
-        Dim Repo As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        Do Until File.Exists(Path.Combine(Repo.FullName, "src", "Database", "build.sh"))
-            Repo = Repo.Parent
-        Loop
-        Using Build = Process.Start(New ProcessStartInfo("sh", $"""{Path.Combine(Repo.FullName, "src", "Database", "build.sh")}"" ""{DataFolder}""") With {.UseShellExecute = False})
-            Build.WaitForExit()
-            Assert.Equal(0, Build.ExitCode)
-        End Using
-        AppDomain.CurrentDomain.SetData("DataDirectory", DataFolder)
         Language.LastConnectionString = Language.DefaultConnectionString
         Global.Tarot_3.My.MySettings.Default.InterpretationWindow = False
     End Sub

@@ -7,22 +7,13 @@ Public Class ShareTests
     Implements IDisposable
 
     Private Const Flags = BindingFlags.NonPublic Or BindingFlags.Instance
-    Private ReadOnly DataFolder As String = Path.Combine(Path.GetTempPath(), "tarot-share-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly DataFolder As String = TestData.NewDataFolder()
     Private ReadOnly Board As Tablero
     ' The texts of the message boxes the code showed, each answered with its default button.
     Private ReadOnly Messages As New List(Of String)
     Private ReadOnly Answerer As New Windows.Forms.Timer With {.Interval = 200}
 
     Public Sub New()
-        Dim Repo As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        Do Until File.Exists(Path.Combine(Repo.FullName, "src", "Database", "build.sh"))
-            Repo = Repo.Parent
-        Loop
-        Using Build = Process.Start(New ProcessStartInfo("sh", $"""{Path.Combine(Repo.FullName, "src", "Database", "build.sh")}"" ""{DataFolder}""") With {.UseShellExecute = False})
-            Build.WaitForExit()
-            Assert.Equal(0, Build.ExitCode)
-        End Using
-        AppDomain.CurrentDomain.SetData("DataDirectory", DataFolder)
         Language.LastConnectionString = Language.DefaultConnectionString
         Global.Tarot_3.My.MySettings.Default.InterpretationWindow = False
         Language.LastCulture = New Globalization.CultureInfo("es-ES")
