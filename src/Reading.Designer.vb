@@ -152,7 +152,7 @@ Partial Class Reading
         resources.ApplyResources(Me.TxtSignificado, "TxtSignificado")
         Me.TxtSignificado.BackColor = System.Drawing.Color.Black
         Me.TxtSignificado.BorderStyle = System.Windows.Forms.BorderStyle.None
-        Me.TxtSignificado.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.CartaBindingSource, "SIGNIFICADO", True, System.Windows.Forms.DataSourceUpdateMode.OnValidation, "COMO UNA CABRA"))
+        Me.TxtSignificado.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.CartaBindingSource, "SIGNIFICADO", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged, "COMO UNA CABRA"))
         Me.TxtSignificado.ForeColor = System.Drawing.SystemColors.HotTrack
         Me.TxtSignificado.Name = "TxtSignificado"
         Me.TxtSignificado.ReadOnly = True

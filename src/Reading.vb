@@ -273,6 +273,7 @@ Public Class Reading
             Try
                 TempImage = New Bitmap(MyImportDialog.FileNames(i))
                 PbCard.Image = TempImage.Clone
+                PbCard.DataBindings("Image").WriteValue() ' Mono pushes a PictureBox's Image into its row only when asked
                 TempImage.Dispose()
                 ChangeImage = True
             Catch ex As Exception

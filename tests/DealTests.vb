@@ -5,20 +5,11 @@ Public Class DealTests
     Implements IDisposable
 
     Private Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
-    Private ReadOnly DataFolder As String = Path.Combine(Path.GetTempPath(), "tarot-deal-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly DataFolder As String = TestData.NewDataFolder()
     Private ReadOnly Forms As Object = GetType(Tablero).Assembly.GetType("Tarot_3.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
     Private ReadOnly Board As Tablero
 
     Public Sub New()
-        Dim Repo As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        Do Until File.Exists(Path.Combine(Repo.FullName, "src", "Database", "build.sh"))
-            Repo = Repo.Parent
-        Loop
-        Using Build = Process.Start(New ProcessStartInfo("sh", $"""{Path.Combine(Repo.FullName, "src", "Database", "build.sh")}"" ""{DataFolder}""") With {.UseShellExecute = False})
-            Build.WaitForExit()
-            Assert.Equal(0, Build.ExitCode)
-        End Using
-        AppDomain.CurrentDomain.SetData("DataDirectory", DataFolder)
         ' The language the board's Load sets first (the database of es-ES is TAROT.mdb).
         Language.LastCulture = New Globalization.CultureInfo("es-ES")
         Language.LastConnectionString = Language.DefaultConnectionString
@@ -159,6 +150,24 @@ Public Class DealTests
         Reading.TxtSearch.Text = "xyz"
         Assert.Equal("LA LUNA", Reading.LblArcano2.Text)
         Reading.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ShowModeSavesAnEditedMeaningOfAUserDeck()
+        Dim Deck = Board.GetDataTable("CLUDUS TRIUMPHORUM")
+        Deck.TableName = "CMI BARAJA"
+        Deck.PrimaryKey = {Deck.Columns(0)}
+        Assert.True(Board.SqlCreateTable(Deck) AndAlso Board.SqlInsertRows(Deck, Deck.Rows))
+        Board.ChangeCardsDeck("MI BARAJA")
+        Board.Mode = Tablero.Modes.Show
+        Dim Reading = CType(Forms.Reading, Reading)
+        Reading.Show()
+        Reading.CartaBindingNavigator.MoveNextItem.PerformClick()
+        ' Typed into the meaning box, then the navigator's save button: the text reaches the deck's table.
+        Reading.TxtSignificado.Text = "Nuevo comienzo."
+        Reading.BtnSaveCard.PerformClick()
+        Reading.Close()
+        Assert.Equal("Nuevo comienzo.", Board.GetDataTable("CMI BARAJA").Rows(1)("SIGNIFICADO"))
     End Sub
 
     <Fact>
