@@ -147,7 +147,7 @@ Partial Public Class Tablero
                                 If .DirectoryExists(Path & "Download") Then
                                     .DeleteDirectory(Path & "Download", FileIO.DeleteDirectoryOption.DeleteAllContents)
                                 End If
-                                .CreateDirectory(Path & "Download") ' Mono's DownloadFile does not make the folder of a "\" path
+                                .CreateDirectory(Path & "Download") ' Mono's DownloadFile does not make the folder it downloads into
                                 TabletClear()
                                 StatusMessage(My.Resources.Text.STATUS_DONWLOADING)
                                 With My.Computer.Network

@@ -4,10 +4,6 @@
 Namespace Global.System.Deployment.Application
     Public Class ApplicationDeployment
         Public ReadOnly Property CurrentVersion As Version
-            Get
-                Throw New InvalidOperationException("The application is not network deployed.")
-            End Get
-        End Property
     End Class
 End Namespace
 

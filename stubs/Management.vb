@@ -2,27 +2,21 @@
 ' program makes, "select MaxClockSpeed from Win32_Processor", from the processor's own figures
 ' (cpufreq's maximum frequency, else the "cpu MHz" of /proc/cpuinfo), in MHz as WMI gives it.
 Imports System.IO
-Imports System.Text.RegularExpressions
 
 Namespace Global.System.Management
     Public Class ManagementObjectSearcher
-        Private ReadOnly Query As Match
+        Private ReadOnly Query As String
 
         Public Sub New(queryString As String)
-            Query = Regex.Match(queryString, "^\s*select\s+(.+?)\s+from\s+(\w+)\s*$", RegexOptions.IgnoreCase)
+            Query = queryString
         End Sub
 
-        ''' <summary>One object per processor package, holding the selected properties.</summary>
+        ''' <summary>One object for the processor, holding its MaxClockSpeed.</summary>
         Public Function [Get]() As ManagementObjectCollection
-            If Not Query.Success OrElse Not Query.Groups(2).Value.Equals("Win32_Processor", StringComparison.OrdinalIgnoreCase) Then
-                Throw New NotSupportedException("WMI query not supported here")
+            If Not Query.Equals("select MaxClockSpeed from Win32_Processor", StringComparison.OrdinalIgnoreCase) Then
+                Throw New NotSupportedException("WMI query not supported here: " & Query)
             End If
-            Dim Result As New ManagementObject
-            For Each Name As String In Query.Groups(1).Value.Split(","c).Select(Function(s) s.Trim())
-                If Not Name.Equals("MaxClockSpeed", StringComparison.OrdinalIgnoreCase) Then Throw New NotSupportedException("WMI property not supported here: " & Name)
-                Result.Properties(Name) = MaxClockSpeed()
-            Next
-            Return New ManagementObjectCollection From {Result}
+            Return New ManagementObjectCollection From {New ManagementObject From {{"MaxClockSpeed", MaxClockSpeed()}}}
         End Function
 
         Private Shared Function MaxClockSpeed() As UInteger
@@ -38,13 +32,8 @@ Namespace Global.System.Management
         Inherits List(Of ManagementObject)
     End Class
 
+    ''' <summary>A WMI object's properties, read by name.</summary>
     Public Class ManagementObject
-        Friend ReadOnly Properties As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
-
-        Default Public ReadOnly Property Item(propertyName As String) As Object
-            Get
-                Return Properties(propertyName)
-            End Get
-        End Property
+        Inherits Dictionary(Of String, Object)
     End Class
 End Namespace
