@@ -296,12 +296,14 @@ Partial Public Class Tablero
             .Hide()
             CenterMessage()
 
-            ' Only the first child is closed and removed.
+            ' Only the first child is closed, removed and disposed (Mono does not dispose a child
+            ' form closed while a modal dialog runs), so that the next Reading is a new top-level form.
             If (.Controls.Count >= 1) Then
                 Dim frmChild As Form = .Controls(0)
                 frmChild.Hide()
                 frmChild.Close()
                 .Controls.Remove(frmChild)
+                frmChild.Dispose()
             End If
         End With
     End Sub

@@ -153,6 +153,46 @@ Public Class DealTests
     End Sub
 
     <Fact>
+    Public Sub ShowCardsAfterADealOpensTheDeckAndBringsThePanelBack()
+        ' The board on screen, without its Load (which takes the user's data folder) and its first spread.
+        GetType(Form).GetEvent("Load").RemoveEventHandler(Board, GetType(Tablero).GetMethod("Tablero_Load", Hidden).CreateDelegate(GetType(EventHandler), Board))
+        Board.Filename = ""
+        Board.Show()
+        DealSpread("TRES CARTAS")
+        For Each Card In Cards()
+            Click(Card)
+        Next
+        ' Each modal window is answered as a user would: the deck is looked at and closed, the
+        ' settings turn the reading window off.
+        Dim Decks As New List(Of Reading)
+        Using Answerer As New Windows.Forms.Timer With {.Interval = 200}
+            AddHandler Answerer.Tick, Sub()
+                                          For Each Frm In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso f.Visible).ToArray()
+                                              If TypeOf Frm Is Config Then
+                                                  CType(Frm, Config).ChkLstDecks.SetItemChecked(0, False)
+                                                  CType(Frm, Config).ChkLstDecks.SelectedIndex = 0
+                                                  CType(Frm, Config).BtnApply.PerformClick()
+                                              Else
+                                                  Decks.Add(CType(Frm, Reading))
+                                              End If
+                                              Frm.Close()
+                                          Next
+                                      End Sub
+            Answerer.Start()
+            Board.BtnShowCards.PerformClick()
+            Assert.True(Board.PnlForms.Visible)
+            Assert.Same(Forms.Reading, Board.PnlForms.Controls(0))
+            ' The settings close the panel while their own window is modal, then the deck is shown again.
+            Board.BtnConfig.PerformClick()
+            Assert.False(Board.PnlForms.Visible)
+            Board.BtnShowCards.PerformClick()
+        End Using
+        Assert.Equal(2, Decks.Count)
+        Assert.All(Decks, Sub(d) Assert.True(d.IsDisposed))
+        Assert.Equal(Tablero.Modes.Run, Board.Mode)
+    End Sub
+
+    <Fact>
     Public Sub ShowModeSavesAnEditedMeaningOfAUserDeck()
         Dim Deck = Board.GetDataTable("CLUDUS TRIUMPHORUM")
         Deck.TableName = "CMI BARAJA"
