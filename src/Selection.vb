@@ -147,7 +147,9 @@ Public Class Selection
             Tablero.BtnNew.PerformClick()
         Else
             Me.Hide()
-            Tablero.BtnImport.PerformClick()
+            ' Called directly: Mono disables the board while this list is modal, and PerformClick of a
+            ' disabled button does nothing.
+            Tablero.BtnImport_Click(Tablero.BtnImport, e)
             LoadItems()
             Me.Show()
         End If

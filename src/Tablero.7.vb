@@ -171,7 +171,7 @@ Partial Public Class Tablero
         RestoreMark()
     End Sub
 
-    Private Sub BtnImport_Click(sender As Object, e As EventArgs) Handles BtnImport.Click
+    Protected Friend Sub BtnImport_Click(sender As Object, e As EventArgs) Handles BtnImport.Click
         SetMark(sender)
         Dim Result As DialogResult = Import.ShowDialog(Me)
         Import.Dispose()

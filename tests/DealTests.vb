@@ -154,10 +154,7 @@ Public Class DealTests
 
     <Fact>
     Public Sub ShowCardsAfterADealOpensTheDeckAndBringsThePanelBack()
-        ' The board on screen, without its Load (which takes the user's data folder) and its first spread.
-        GetType(Form).GetEvent("Load").RemoveEventHandler(Board, GetType(Tablero).GetMethod("Tablero_Load", Hidden).CreateDelegate(GetType(EventHandler), Board))
-        Board.Filename = ""
-        Board.Show()
+        TestData.ShowBoard(Board)
         DealSpread("TRES CARTAS")
         For Each Card In Cards()
             Click(Card)

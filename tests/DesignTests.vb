@@ -159,6 +159,41 @@ Public Class DesignTests
     End Sub
 
     <Fact>
+    Public Sub ImportFromTheDeckListListsTheNewDeck()
+        Dim Files = Enumerable.Range(0, 22).Select(Function(i) Picture(Color.FromArgb(i * 10, 0, 0))).ToArray()
+        Dim Pressed = False, Listed As String() = Nothing
+        ' Each modal window is answered as a user would: Import in the deck list, then 22 pictures and a
+        ' name in the Import form, then the list, shown again, is read and closed.
+        Using Answerer As New Windows.Forms.Timer With {.Interval = 200}
+            AddHandler Answerer.Tick, Sub()
+                                          For Each Frm In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso f.Visible).ToArray()
+                                              If TypeOf Frm Is Import Then
+                                                  For Each F In Files
+                                                      Invoke(Frm, "AddCard", F)
+                                                  Next
+                                                  CType(Frm, Import).TxtSetName.Text = "Mi Baraja"
+                                                  CType(Frm, Import).BtnSave.PerformClick()
+                                              ElseIf Not Pressed Then
+                                                  Pressed = True
+                                                  Frm.BeginInvoke(Sub() CType(Frm, Selection).BtnAdd.PerformClick())
+                                              Else
+                                                  Listed = CType(Frm, Selection).LstData.Items.Cast(Of String).ToArray()
+                                                  Frm.Close()
+                                              End If
+                                          Next
+                                      End Sub
+            Answerer.Start()
+            TestData.ShowBoard(Board)
+            Board.BtnDeckOfCard.PerformClick()
+        End Using
+        Assert.Contains("Mi Baraja", Listed)
+        Assert.True(Board.IsTableExist("CMI BARAJA"))
+        For Each F In Files
+            File.Delete(F)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub TableKindsAndPredefinedNames()
         Assert.True(Tablero.IsSetOfCards("TCRUZ CELTA"))
         Assert.False(Tablero.IsSetOfCards("tcruz celta"))

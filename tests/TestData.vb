@@ -16,6 +16,17 @@ Friend Module TestData
         Return Folder
     End Function
 
+    ''' <summary>
+    ''' The board shown on screen without its Load, which takes the user's data folder, and without the
+    ''' first spread its Shown asks for.
+    ''' </summary>
+    Friend Sub ShowBoard(Board As Tablero)
+        Dim Load = GetType(Tablero).GetMethod("Tablero_Load", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        GetType(Form).GetEvent("Load").RemoveEventHandler(Board, Load.CreateDelegate(GetType(EventHandler), Board))
+        Board.Filename = ""
+        Board.Show()
+    End Sub
+
     ''' <summary>The repository's folder.</summary>
     Friend Function RepoFolder() As String
         Dim Repo As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
