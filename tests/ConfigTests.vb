@@ -1,4 +1,5 @@
 Public Class ConfigTests
+    Inherits ProgramStart
 
     ' stubs/services.sh has put stubs/tarot3.cfg in this working folder and on the FTP stand-in,
     ' whose copy is the older one, so the local copy is kept and must be the one read.

@@ -2,13 +2,13 @@ Imports System.Drawing.Imaging
 
 ''' <summary>The board's database work on a database built from src/Database's scripts in a temporary data folder.</summary>
 Public Class DatabaseTests
+    Inherits ProgramStart
     Implements IDisposable
 
     Private ReadOnly DataFolder As String = TestData.NewDataFolder()
     Private ReadOnly Board As Tablero
 
     Public Sub New()
-        Language.LastConnectionString = Language.DefaultConnectionString
         Board = New Tablero()
     End Sub
 

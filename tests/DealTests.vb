@@ -2,6 +2,7 @@ Imports System.Reflection
 
 ''' <summary>Dealing a spread, choosing a deck and showing the cards, on the program's default board (its forms reach each other through My.Forms) over a database built from src/Database's scripts.</summary>
 Public Class DealTests
+    Inherits ProgramStart
     Implements IDisposable
 
     Private Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
@@ -10,9 +11,6 @@ Public Class DealTests
     Private ReadOnly Board As Tablero
 
     Public Sub New()
-        ' The language the board's Load sets first (the database of es-ES is TAROT.mdb).
-        Language.LastCulture = New Globalization.CultureInfo("es-ES")
-        Language.LastConnectionString = Language.DefaultConnectionString
         With Global.Tarot_3.My.MySettings.Default
             .StackShow = False
             .Effect = False

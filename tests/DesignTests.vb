@@ -3,6 +3,7 @@ Imports System.Reflection
 ''' <summary>Design a spread, delete a spread or deck, import a deck, on the program's own board (its default
 ''' instance, which Reading, Selection and Import join) over a database built in a temporary data folder.</summary>
 Public Class DesignTests
+    Inherits ProgramStart
     Implements IDisposable
 
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
@@ -11,8 +12,6 @@ Public Class DesignTests
     Private ReadOnly Board As Tablero
 
     Public Sub New()
-        Language.LastCulture = New Globalization.CultureInfo("es-ES")
-        Language.LastConnectionString = Language.DefaultConnectionString
         Global.Tarot_3.My.MySettings.Default.InterpretationWindow = False
         Board = DefaultForm("Tablero")
     End Sub

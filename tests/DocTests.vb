@@ -5,6 +5,7 @@ Imports DocumentFormat.OpenXml.Packaging
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 Public Class DocTests
+    Inherits ProgramStart
 
     Private Shared Function Invoke(target As Object, type As Type, name As String, ParamArray args() As Object) As Object
         Return type.GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, args)
@@ -14,7 +15,6 @@ Public Class DocTests
     Public Sub WordFileHoldsTheDealtReading()
         ' The program's database, built from src/Database's scripts in a folder of its own.
         Dim folder = TestData.NewDataFolder()
-        Language.LastConnectionString = Language.DefaultConnectionString
         Global.Tarot_3.My.MySettings.Default.InterpretationWindow = False
         Dim board As New Tablero()
 

@@ -2,6 +2,7 @@ Imports System.Globalization
 Imports System.Threading
 
 Public Class FormsTests
+    Inherits ProgramStart
 
     <Fact>
     Public Sub EveryLocalizedFormCanBeCreated()

@@ -1,4 +1,5 @@
 Public Class HoroscopeTests
+    Inherits ProgramStart
 
     <Fact>
     Public Sub DateGivesSignFromItsFirstDay()

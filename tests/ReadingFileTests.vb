@@ -2,6 +2,7 @@ Imports System.Reflection
 
 ''' <summary>Saving a reading (.lts, .txt, .html), opening a .lts and keeping the board between runs.</summary>
 Public Class ReadingFileTests
+    Inherits ProgramStart
     Implements IDisposable
 
     Private Const Flags = BindingFlags.NonPublic Or BindingFlags.Instance
@@ -9,7 +10,6 @@ Public Class ReadingFileTests
     Private ReadOnly Boards As New List(Of Tablero)
 
     Public Sub New()
-        Language.LastConnectionString = Language.DefaultConnectionString
         Global.Tarot_3.My.MySettings.Default.InterpretationWindow = False
     End Sub
 

@@ -3,6 +3,7 @@ Imports System.Runtime.Serialization
 
 ''' <summary>Settings and languages, About, Help and the remote configuration's rules.</summary>
 Public Class SettingsTests
+    Inherits ProgramStart
 
     Private Const Flags = BindingFlags.NonPublic Or BindingFlags.Instance
 
@@ -87,7 +88,6 @@ Public Class SettingsTests
     <Fact>
     Public Sub ConfigAppliesAChangedOption()
         Dim Folder = TestData.NewDataFolder()
-        Language.LastCulture = New Globalization.CultureInfo("es-ES") ' as the start leaves it
         Dim Settings = Global.Tarot_3.My.MySettings.Default
         Dim Form As New Config()
         Try
@@ -153,7 +153,6 @@ Public Class SettingsTests
     <Fact>
     Public Sub ResetRestoresTheDefaults()
         Dim Folder = TestData.NewDataFolder()
-        Language.LastCulture = New Globalization.CultureInfo("es-ES") ' as the start leaves it
         Dim Settings = Global.Tarot_3.My.MySettings.Default
         Settings.SendLog = True : Settings.ShowNumbers = False : Settings.BackColor = Color.Teal
         Dim Form As New Config()

@@ -4,6 +4,7 @@ Imports System.Text.RegularExpressions
 ''' <summary>Share (e-mail body, publish on the FTP and web stand-ins, copy) and the close's backup and log,
 ''' on the board the program's forms use (Publish works on it), with a database built from src/Database's scripts.</summary>
 Public Class ShareTests
+    Inherits ProgramStart
     Implements IDisposable
 
     Private Const Flags = BindingFlags.NonPublic Or BindingFlags.Instance
@@ -14,9 +15,7 @@ Public Class ShareTests
     Private ReadOnly Answerer As New Windows.Forms.Timer With {.Interval = 200}
 
     Public Sub New()
-        Language.LastConnectionString = Language.DefaultConnectionString
         Global.Tarot_3.My.MySettings.Default.InterpretationWindow = False
-        Language.LastCulture = New Globalization.CultureInfo("es-ES")
         ' My.Forms.Tablero of the program, dealt with the three-card spread.
         Dim Forms = GetType(Tablero).Assembly.GetType("Tarot_3.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
         Board = CType(Forms.GetType().GetProperty("Tablero").GetValue(Forms), Tablero)

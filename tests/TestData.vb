@@ -37,3 +37,22 @@ Friend Module TestData
     End Function
 
 End Module
+
+''' <summary>
+''' What every test class inherits: each test starts from the settings and the language that the program's
+''' start leaves (Tablero_Load on a new machine), whatever an earlier test or run left in the settings file.
+''' </summary>
+Public MustInherit Class ProgramStart
+
+    Protected Sub New()
+        With Global.Tarot_3.My.MySettings.Default
+            .Reset()
+            ' As Tablero_Load mends them: Mono saves a setting never read as an empty value.
+            If .Language = Nothing Then .Language = "es-ES"
+            If .BackColor.IsEmpty Then .BackColor = Color.Transparent
+            Language.LastCulture = New Globalization.CultureInfo(.Language)
+        End With
+        Language.LastConnectionString = Language.DefaultConnectionString
+    End Sub
+
+End Class

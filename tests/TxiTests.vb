@@ -1,4 +1,5 @@
 Public Class TxiTests
+    Inherits ProgramStart
 
     <Fact>
     Public Sub SavedTextReadsBackTheSameTables()
