@@ -55,18 +55,14 @@ Public Class SettingsTests
 
     <Fact>
     Public Sub DataBaseNameFollowsTheCulture()
-        Try
-            Assert.Equal(Language.DefaultConnectionString, Language.ChangeLocaleDataBaseName("es-ES"))
-            Assert.Equal("TAROT.mdb", Language.GetDataBaseName())
-            Dim English = Language.ChangeLocaleDataBaseName("en-US")
-            Assert.Contains("|DataDirectory|\TAROT.en-US.mdb;", English)
-            Assert.Equal("TAROT.en-US.mdb", Language.GetDataBaseName())
-            ' Each call starts again from the default name: codes never pile up.
-            Language.ChangeLocaleDataBaseName("en-GB")
-            Assert.Equal("TAROT.en-GB.mdb", Language.GetDataBaseName(Language.LastConnectionString))
-        Finally
-            Language.LastConnectionString = Language.DefaultConnectionString
-        End Try
+        Assert.Equal(Language.DefaultConnectionString, Language.ChangeLocaleDataBaseName("es-ES"))
+        Assert.Equal("TAROT.mdb", Language.GetDataBaseName())
+        Dim English = Language.ChangeLocaleDataBaseName("en-US")
+        Assert.Contains("|DataDirectory|\TAROT.en-US.mdb;", English)
+        Assert.Equal("TAROT.en-US.mdb", Language.GetDataBaseName())
+        ' Each call starts again from the default name: codes never pile up.
+        Language.ChangeLocaleDataBaseName("en-GB")
+        Assert.Equal("TAROT.en-GB.mdb", Language.GetDataBaseName(Language.LastConnectionString))
     End Sub
 
     <Fact>
@@ -105,7 +101,6 @@ Public Class SettingsTests
             Assert.False(Form.BtnApply.Enabled)
         Finally
             Form.Dispose()
-            Settings.Reset()
             Directory.Delete(Folder, True)
         End Try
     End Sub
@@ -126,8 +121,6 @@ Public Class SettingsTests
             Assert.Equal("TAROT.mdb", Language.GetDataBaseName())
         Finally
             Form.Dispose()
-            Language.LastConnectionString = Language.DefaultConnectionString
-            Language.LastCulture = New Globalization.CultureInfo("es-ES")
         End Try
     End Sub
 
@@ -144,9 +137,6 @@ Public Class SettingsTests
             Assert.Equal("es-ES", GetType(Config).GetField("SelectCi", Flags).GetValue(Form))
         Finally
             Form.Dispose()
-            Settings.Reset()
-            Language.LastCulture = New Globalization.CultureInfo("es-ES")
-            Language.LastConnectionString = Language.DefaultConnectionString
         End Try
     End Sub
 
@@ -164,7 +154,6 @@ Public Class SettingsTests
             Assert.Equal("es-ES", Settings.Language)
         Finally
             Form.Dispose()
-            Settings.Reset()
             Directory.Delete(Folder, True)
         End Try
     End Sub
@@ -190,7 +179,6 @@ Public Class SettingsTests
             Assert.Equal(Color.Teal.ToArgb, Board.BackColor.ToArgb)
         Finally
             Board.Dispose()
-            Settings.Reset()
             File.Delete(Picture)
         End Try
     End Sub

@@ -159,24 +159,19 @@ Public Class ShareTests
     <Fact>
     Public Sub CloseWithSendLogUploadsTheLogAndDeletesIt()
         Dim Settings = Global.Tarot_3.My.MySettings.Default
-        Dim Sent = Settings.SendLog
         Dim Log = GetType(Tablero).Assembly.GetType("Tarot_3.My.MyProject").GetProperty("Application", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing).Log
-        Try
-            Settings.SendLog = True
-            Common.ErrorLog(New InvalidOperationException("share test " & DataFolder))
-            Dim LogFile As String = Log.DefaultFileLogWriter.FullLogFileName
-            Log.DefaultFileLogWriter.Flush()
+        Settings.SendLog = True
+        Common.ErrorLog(New InvalidOperationException("share test " & DataFolder))
+        Dim LogFile As String = Log.DefaultFileLogWriter.FullLogFileName
+        Log.DefaultFileLogWriter.Flush()
 
-            Invoke("Tablero_FormClosed", Board, New FormClosedEventArgs(CloseReason.UserClosing))
+        Invoke("Tablero_FormClosed", Board, New FormClosedEventArgs(CloseReason.UserClosing))
 
-            Assert.False(File.Exists(LogFile))
-            Dim Remote = Board.Cfg(DynamicConfig.FolderType.Log, True, True) & $"Tarot3_{Tablero.Version.Replace(".", "_")}.log"
-            Using Web As New Net.WebClient
-                Assert.Contains("share test " & DataFolder, Web.DownloadString(Remote))
-            End Using
-        Finally
-            Settings.SendLog = Sent
-        End Try
+        Assert.False(File.Exists(LogFile))
+        Dim Remote = Board.Cfg(DynamicConfig.FolderType.Log, True, True) & $"Tarot3_{Tablero.Version.Replace(".", "_")}.log"
+        Using Web As New Net.WebClient
+            Assert.Contains("share test " & DataFolder, Web.DownloadString(Remote))
+        End Using
     End Sub
 
 End Class
