@@ -19,8 +19,6 @@ Module Common
 
         End Try
 
-        MsgBox(Argumento)
-
         Return Argumento
 
     End Function
@@ -54,6 +52,9 @@ Module Common
                 ' Only one level of inner exception is written; deeper ones are not logged.
                 .WriteException(ex.InnerException)
             End If
+            ' Closed after each entry: each thread has its own My.Application and so its own writer,
+            ' and Mono's writer cannot open the file while another one holds it.
+            .DefaultFileLogWriter.Close()
 
         End With
 
@@ -236,14 +237,16 @@ Module Common
         Public Sub New()
 
             ' The file name comes from the product name in lower case with the spaces removed,
-            ' e.g. "Tarot Game" gives "tarotgame.cfg".
+            ' e.g. "Tarot Game" gives "tarotgame.cfg". The local copy lives in the program's folder,
+            ' where the download below puts it, whatever the working folder is.
             Dim sfile As String = My.Application.Info.ProductName.Replace(" ", "").ToLower & ".cfg"
+            Dim sPath As String = My.Computer.FileSystem.CombinePath(My.Application.Info.DirectoryPath, sfile)
 
             Buffer = Nothing
 
-            If My.Computer.FileSystem.FileExists(sfile) Then
-                Buffer = My.Computer.FileSystem.ReadAllText(sfile) : Load()
-                Dim LocDate As Date = My.Computer.FileSystem.GetFileInfo(sfile).LastWriteTime
+            If My.Computer.FileSystem.FileExists(sPath) Then
+                Buffer = My.Computer.FileSystem.ReadAllText(sPath) : Load()
+                Dim LocDate As Date = My.Computer.FileSystem.GetFileInfo(sPath).LastWriteTime
 
                 ' If the FTP query fails, ServerDateFile returns Date.MinValue, which is older
                 ' than any local file, so the existing copy is kept.
@@ -251,7 +254,7 @@ Module Common
 
                 ' The old copy is removed before downloading, so only a fresh download is read
                 ' back.
-                My.Computer.FileSystem.DeleteFile(sfile)
+                My.Computer.FileSystem.DeleteFile(sPath)
 
             End If
 
@@ -260,8 +263,8 @@ Module Common
                 AddHandler myWebClient.DownloadFileCompleted, AddressOf DownLoadFinish
                 ' The download is asynchronous, so the constructor returns while the properties
                 ' still hold the local cfg's values or the built-in defaults. They change only when DownLoadFinish runs
-                ' Load. UserState carries the bare file name that DownLoadFinish reads.
-                myWebClient.DownloadFileAsync(New Uri(String.Format("{0}/{1}/{2}", _WebSite, _CfgFolder, sfile)), My.Computer.FileSystem.CombinePath(My.Application.Info.DirectoryPath, sfile), sfile)
+                ' Load. UserState carries the downloaded file's path that DownLoadFinish reads.
+                myWebClient.DownloadFileAsync(New Uri(String.Format("{0}/{1}/{2}", _WebSite, _CfgFolder, sfile)), sPath, sPath)
             End Using
         End Sub
 
@@ -319,6 +322,9 @@ Module Common
                         Load()
                     End If
                 End With
+            ElseIf My.Computer.FileSystem.FileExists(CStr(e.UserState)) Then
+                ' A failed download leaves an empty file, which the next start would read as the cfg.
+                My.Computer.FileSystem.DeleteFile(CStr(e.UserState))
             End If
 
         End Sub
@@ -533,9 +539,9 @@ Module Common
                                    imgres = Nothing
 
                                    Try
-                                       Using MS As New MemoryStream(Imagen)
-                                           Return Image.FromStream(MS)
-                                       End Using
+                                       ' The stream stays open: an Image needs its stream for as
+                                       ' long as it lives.
+                                       Return Image.FromStream(New MemoryStream(Imagen))
                                    Catch ex As Exception
                                        ' After logging, the lambda falls through and returns
                                        ' Nothing, so undecodable bytes give Nothing rather than an

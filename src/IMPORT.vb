@@ -6,6 +6,7 @@ Public Class Import
     ''' more is an index into PnlImages.Controls.
     ''' </summary>
     Private Property PicSelected As Integer = -1
+    Private CardsAdded As Integer = 0
 
     Private Sub BtnCards_Click(sender As Object, e As EventArgs) Handles BtnCards.Click
         'OBTENER ARCHIVOS
@@ -198,14 +199,15 @@ Public Class Import
         ' card boxes have their Tag number painted.
         If Ctrl.Name = PbBackCard.Name Then Exit Sub
         Dim gr = e.Graphics
-        Dim f As New Drawing.Font("Consolas", 8, FontStyle.Bold)
+        Dim f As New Drawing.Font("Consolas", 8, FontStyle.Bold), Br As New SolidBrush(Color.Cyan), P As New Pen(Brushes.Black, 3)
         Dim Texto = CStr(Ctrl.Tag)
         ' The label width is estimated as the font size times the text length. For example, the
         ' tag "12" at size 8 gives a 16 px wide box.
         Dim RectSize As New Drawing.Rectangle(1, 1, CInt(f.Size * Texto.Length), f.Height)
         gr.FillRectangle(Brushes.Black, RectSize)
-        gr.DrawString(Texto, f, New SolidBrush(Color.Cyan), New Drawing.PointF(0, 0))
-        gr.DrawRectangle(New Pen(Brushes.Black, 3), New Rectangle(0, 0, Ctrl.Width - 1, Ctrl.Height - 1))
+        gr.DrawString(Texto, f, Br, New Drawing.PointF(0, 0))
+        gr.DrawRectangle(P, New Rectangle(0, 0, Ctrl.Width - 1, Ctrl.Height - 1))
+        f.Dispose() : Br.Dispose() : P.Dispose()
     End Sub
 
     Private Sub Import2_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -248,8 +250,9 @@ Public Class Import
     End Sub
 
     Private Sub PbBackCard_DragEnter(sender As Object, e As DragEventArgs) Handles PbBackCard.DragEnter
-        ' Without a Move effect the drop is refused and DragDrop never fires.
-        e.Effect = DragDropEffects.Move
+        ' Without a Move effect the drop is refused and DragDrop never fires, so only a dragged card
+        ' box is accepted.
+        If e.Data.GetDataPresent(GetType(PictureBox)) Then e.Effect = DragDropEffects.Move
     End Sub
 
     Private Sub PbBackCard_DragDrop(sender As Object, e As DragEventArgs) Handles PbBackCard.DragDrop
@@ -281,7 +284,9 @@ Public Class Import
             Dim NewCard As New PictureBox
             ' Name is the key used by RemoveByKey when duplicates are removed. Tag is the position
             ' index shown in the corner and used by drag and drop.
-            NewCard.Name = CStr(PnlImages.Controls.Count)
+            ' A counter that no deletion takes back keeps the names unique.
+            CardsAdded += 1
+            NewCard.Name = CStr(CardsAdded)
             NewCard.AllowDrop = True
             NewCard.Width = 78
             NewCard.Height = 136
@@ -314,13 +319,14 @@ Public Class Import
             Me.Cursor = Cursors.Default
             MsgBox(String.Format(My.Resources.Text.IMPORT_LOAD_IMAGE_ERROR, ""), MsgBoxStyle.Critical)
             Common.ErrorLog(ex)
+            DoIt = False
         End Try
         Return DoIt
     End Function
 
     Private Sub Import2_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
-        PnlImages.Controls.Clear()
         FreeImages()
+        PnlImages.Controls.Clear()
     End Sub
 
     Private Sub Import2_KeyUp(sender As Object, e As KeyEventArgs) Handles Me.KeyUp
@@ -328,7 +334,9 @@ Public Class Import
     End Sub
 
     Private Sub FreeImages()
-        For Each pic As PictureBox In PnlImages.Controls
+        ' A copy is walked, since a disposed box leaves the panel; a box does not dispose its picture.
+        For Each pic As PictureBox In PnlImages.Controls.OfType(Of PictureBox).ToArray
+            pic.Image.Dispose()
             pic.Dispose()
         Next
     End Sub
@@ -342,7 +350,9 @@ Public Class Import
 
     Private Sub MnuCardsDelete_Click(sender As Object, e As EventArgs) Handles MnuCardDelete.Click
         If PicSelected > -1 then 
+            Dim Removed As Control = PnlImages.Controls(PicSelected)
             PnlImages.Controls.RemoveAt(PicSelected) 
+            Removed.Dispose()
             'REASIGNAR EL TAG
             For i = 0 to PnlImages.Controls.Count - 1 
                 ' Tags are renumbered after a removal so they keep matching positions for drag and
@@ -383,6 +393,10 @@ Public Class Import
             'BORRAR LAS IMAGENES REPETIDAS
             For Each img In Ignore.Items
                 PnlImages.Controls.RemoveByKey(Cstr(img))
+            Next
+            ' Tags are renumbered so they keep matching positions for drag and drop.
+            For i = 0 To PnlImages.Controls.Count - 1
+                PnlImages.Controls.Item(i).Tag = i
             Next
             Ignore.Dispose()
             My.Application.DoEvents()

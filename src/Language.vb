@@ -62,9 +62,8 @@ Module Language 'Variables Globales del proyecto
 
         If TypeOf ItemsLanguage Is ToolStripMenuItem Then
             Dim MenuItems As ToolStripMenuItem = ItemsLanguage
-            ' The typed loop variable casts every drop-down item, so all of them must be
-            ' ToolStripMenuItem.
-            For Each Menu As ToolStripMenuItem In MenuItems.DropDownItems
+            ' Any drop-down item is walked; only menu items give a culture.
+            For Each Menu As ToolStripItem In MenuItems.DropDownItems
                 If TypeOf Menu Is ToolStripMenuItem Then Cultura.Add(Menu.Text.Substring(Menu.Text.Length - 6, 5))
             Next
         End If
@@ -132,6 +131,8 @@ Module Language 'Variables Globales del proyecto
             MsgBox("Error change culture!", MsgBoxStyle.Critical)
             Common.ErrorLog(ex)
         End Try
+        ' On failure the thread and the texts go back to the culture still stored.
+        If Not Changed Then Thread.CurrentThread.CurrentCulture = LastCulture : My.Resources.Text.Culture = LastCulture
 
         Frm.Location = SL
         If Hide Then Frm.Visible = True
@@ -154,8 +155,8 @@ Module Language 'Variables Globales del proyecto
         If ParentContainer Is Nothing Then Return Nothing
         Dim Lista As New List(Of ToolStripMenuItem)
         For Each ctrl In ParentContainer.Items
-            ' Every item that is not a text box is cast to ToolStripMenuItem.
-            If Not TypeOf ctrl Is ToolStripTextBox Then Lista.Add(ctrl)
+            ' Only menu items are listed; separators, boxes and other items are left out.
+            If TypeOf ctrl Is ToolStripMenuItem Then Lista.Add(ctrl)
         Next
         Return Lista ' Use with Form
     End Function

@@ -96,11 +96,14 @@ Public Class Publish
             Tablero.StatusMessage(String.Format("{0} {1}", My.Resources.Text.PUBLISH_PUBLISHING, FtpAddress))
             ' ---------------------------------------------------------------------------------------------------------------
             Dim filename As String = pc.FileSystem.GetName(LocalFile)
+            If Not FtpAddress.EndsWith("/") Then FtpAddress &= "/"
             Dim ftpUri As New Uri(FtpAddress & filename)
             ' ---------------------------------------------------------------------------------------------------------------
             Dim uploadTask As Task
+            ' The account is read here, on the form's thread, not by the upload's worker.
+            Dim UserName As String = Me.TxtUserName.Text, Password As String = Me.TxtPassword.Text
             If Not Me.ChkAnonymousLogin.Checked Then
-                uploadTask = Task.Run(Sub() pc.Network.UploadFile(LocalFile, ftpUri.ToString(), Me.TxtUserName.Text, Me.TxtPassword.Text))
+                uploadTask = Task.Run(Sub() pc.Network.UploadFile(LocalFile, ftpUri.ToString(), UserName, Password))
             Else
                 uploadTask = Task.Run(Sub() pc.Network.UploadFile(LocalFile, ftpUri.ToString()))
             End If

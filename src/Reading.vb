@@ -244,22 +244,21 @@ Public Class Reading
         Visor.Close()
     End Sub
     Private Sub BtnChangeImage_Click(sender As Object, e As EventArgs) Handles BtnChangeImage.Click
-        ' This is reset so a later save refreshes the deck only for images loaded in this run.
-        ChangeImage = False
         Dim MyImportDialog As New OpenFileDialog With {.AddExtension = True, .Multiselect = True, .Filter = My.Resources.Text.IMPORT_FILTER}
         MyImportDialog.ShowDialog(Me)
 
         ' Cancelling the dialog leaves FileNames empty.
-        If MyImportDialog.FileNames.Count = 0 Then Exit Sub
+        If MyImportDialog.FileNames.Count = 0 Then MyImportDialog.Dispose() : Exit Sub
 
-        ' A selection with more files than there are cards is rejected before anything changes.
-        If MyImportDialog.FileNames.Count > CartaBindingSource.Count Then
+        ' A selection with more files than there are cards from the current one to the last is
+        ' rejected before anything changes.
+        If MyImportDialog.FileNames.Count > CartaBindingSource.Count - CartaBindingSource.Position Then
             MsgBox(My.Resources.Text.READING_CHANGE_IMAGE, MsgBoxStyle.Exclamation)
-            Exit Sub
+            MyImportDialog.Dispose() : Exit Sub
         End If
 
         If MyImportDialog.FileNames.Count > 1 Then
-            If MsgBox(String.Format(My.Resources.Text.READING_MULTIPLE_IMAGES, MyImportDialog.FileNames.Count), MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
+            If MsgBox(String.Format(My.Resources.Text.READING_MULTIPLE_IMAGES, MyImportDialog.FileNames.Count), MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.No Then MyImportDialog.Dispose() : Exit Sub
             Tablero.StatusMessage(String.Format(My.Resources.Text.READING_PROCCESSING_IMAGES, "..."))
         End If
 
@@ -305,12 +304,10 @@ Public Class Reading
                     ' The search text is upper-cased but Contains is case-sensitive, so ARCANO
                     ' must be stored in upper case to match. The first matching row wins.
                     If Not String.IsNullOrEmpty(MyCardName) AndAlso MyCardName.Contains(TxtSearch.Text.Trim.ToUpper) Then
-                        .Dispose()
                         CartaBindingSource.Position = i
                         Exit For
                     End If
                 Next
-                .Dispose()
             End With
         End If
     End Sub

@@ -146,16 +146,20 @@ Public Class Selection
             Me.Close()
             Tablero.BtnNew.PerformClick()
         Else
-            Me.Hide()
+            ' Made transparent rather than hidden: hiding a modal dialog ends it, and its caller would
+            ' never get the deck chosen afterwards.
+            Dim SavedOpacity As Double = Me.Opacity
+            Me.Opacity = 0
             ' Called directly: Mono disables the board while this list is modal, and PerformClick of a
             ' disabled button does nothing.
             Tablero.BtnImport_Click(Tablero.BtnImport, e)
             LoadItems()
-            Me.Show()
+            Me.Opacity = SavedOpacity
         End If
     End Sub
 
     Private Sub BtnDelete_Click(sender As Object, e As EventArgs) Handles BtnDelete.Click
+        If Me.LstData.SelectedIndex = -1 Then Exit Sub
         Dim Name As String = Me.LstData.SelectedItem.ToString.ToUpper(Language.LastCulture)
         If Tablero.IsPredefined(Name) Then
             MsgBox(My.Resources.Text.NO_DELETE, MsgBoxStyle.Exclamation)
@@ -165,7 +169,7 @@ Public Class Selection
             Dim SqlDrop As String = String.Format("DROP TABLE [{0}{1}]", IIf(Me.Mode = Selection.Modes.Spread, "T", "C"), Name.Replace("]", "]]"))
             If Tablero.SqlExecute(Language.LastConnectionString, SqlDrop, Nothing, True) Then
                 ' If the deleted table is the one in use, fall back to a fixed default name.
-                If Tablero.Spread = Name Or Tablero.DeckOfCardsName = Name Then
+                If If(Me.Mode = Selection.Modes.Spread, Tablero.Spread, Tablero.DeckOfCardsName) = Name Then
                     If Me.Mode = Selection.Modes.Spread Then
                         If Reading.Visible Then Tablero.ClosePanel()
                         Tablero.TabletClear()

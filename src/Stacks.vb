@@ -8,7 +8,7 @@ Public Class Stacks
     Dim Save As Button
 
     Private Sub BtnClose_Click(sender As Object, e As EventArgs) Handles BtnClose.Click
-        Mount = Nothing
+        Mount = -1
         Timer1.Start()
         Result = DialogResult.Cancel
     End Sub

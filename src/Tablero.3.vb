@@ -120,7 +120,7 @@ Partial Public Class Tablero
     ''' <param name="DataBaseName">The name of the DataBaseName to check (with extension)</param>
     ''' <param name="ShowError">If error would be shown or not</param>
     Friend Function CheckDataBaseFile(ByVal DataBaseName As String, Optional ShowError As Boolean = True) As Boolean
-        Dim DataBase As String = DataBaseName.Substring(0, DataBaseName.LastIndexOf(".")) 'Remove the extension and point from the database name
+        Dim DataBase As String = IO.Path.GetFileNameWithoutExtension(DataBaseName) 'Remove the extension and point from the database name
         CheckDataBaseFile = False
         If Not IsNothing(DataBaseName) Then
             Try
@@ -253,7 +253,9 @@ Partial Public Class Tablero
                 If .BackGroundImage <> Nothing Then
                     If My.Computer.FileSystem.FileExists(My.Settings.BackGroundImage) Then
                         Try
-                            BackgroundImage = Common.ByteArrayToImage(Common.RedimImage(Bitmap.FromFile(.BackGroundImage), 1024, 640))
+                            Using Source As Image = Bitmap.FromFile(.BackGroundImage)
+                                BackgroundImage = Common.ByteArrayToImage(Common.RedimImage(Source, 1024, 640))
+                            End Using
                         Catch
                             BackgroundImage = My.Resources.background
                         End Try

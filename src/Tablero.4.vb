@@ -412,7 +412,7 @@ Partial Public Class Tablero
         Dim yi As Integer
         If dy < 0 Then
             yi = -yd
-            dy = -dy / yd
+            dy = -dy
         Else
             yi = yd
         End If
@@ -420,58 +420,59 @@ Partial Public Class Tablero
         Dim xi As Integer
         If dx < 0 Then
             xi = -xd
-            dx = -dx / xd
+            dx = -dx
         Else
             xi = xd
+        End If
 
-            x = x0
-            y = y0
-            pCarta.Location = New Point(x, y)
+        x = x0
+        y = y0
+        pCarta.Location = New Point(x, y)
 
-            If (dx > dy) Then
-                '   ;m <= 1
-                e = 2 * dy - dx
-                Dim a As Integer = 2 * dy
-                Dim b As Integer = 2 * (dy - dx)
+        If (dx > dy) Then
+            '   ;m <= 1
+            e = 2 * dy - dx
+            Dim a As Integer = 2 * dy
+            Dim b As Integer = 2 * (dy - dx)
 
-                Do While (x < x1)
-                    x += xi
-                    If (e < 0) Then
-                        e += a
-                    Else
-                        y += yi
-                        e += b
-                    End If
-
-
-                    pCarta.Location = New Point(x, y)
-                    ' DoEvents between steps repaints the card so the slide is visible.
-                    My.Application.DoEvents()
-                    Sleep2(5)
-
-                Loop
-            Else
-                ' ; m > 1
-                e = 2 * dx - dy
-
-                Dim a As Integer = 2 * dx
-                Dim b As Integer = 2 * (dx - dy)
-                Do While (y < y1 - 1)
+            ' The card steps towards x1 from either side, and towards y1 in the loop below.
+            Do While (x1 - x) * Math.Sign(xi) > 0
+                x += xi
+                If (e < 0) Then
+                    e += a
+                Else
                     y += yi
-                    If (e < 0) Then
-                        e += a
-                    Else
-                        x += xi
-                        e += b
-                    End If
+                    e += b
+                End If
 
 
-                    pCarta.Location = New Point(x, y)
-                    My.Application.DoEvents()
-                    Sleep2(5)
+                pCarta.Location = New Point(x, y)
+                ' DoEvents between steps repaints the card so the slide is visible.
+                My.Application.DoEvents()
+                Sleep2(5)
 
-                Loop
-            End If
+            Loop
+        Else
+            ' ; m > 1
+            e = 2 * dx - dy
+
+            Dim a As Integer = 2 * dx
+            Dim b As Integer = 2 * (dx - dy)
+            Do While (y1 - y) * Math.Sign(yi) > 1
+                y += yi
+                If (e < 0) Then
+                    e += a
+                Else
+                    x += xi
+                    e += b
+                End If
+
+
+                pCarta.Location = New Point(x, y)
+                My.Application.DoEvents()
+                Sleep2(5)
+
+            Loop
         End If
         ' The card always ends exactly at (x1, y1), whatever the stepping loops reached.
         pCarta.Location = New Point(x1, y1)
@@ -498,6 +499,7 @@ Partial Public Class Tablero
 
             If sender.Name = Me.PbMonton.Name Then
 
+                pen.Dispose()
                 pen = New Pen(Color.LightCyan, 3)
                 fontColor.Color = Color.Red
 

@@ -81,7 +81,7 @@ Partial Public Class Tablero
                 If e.Button = MouseButtons.Left Then
                     ' Releasing the dragged pile in design mode adds a new position. The pile then
                     ' returns to its start point.
-                    If sender.Name = PbMonton.Name And Moving And ArrayCount(ImgCards) <= DeckOfCardsNumber Then
+                    If sender.Name = PbMonton.Name And Moving And ArrayCount(ImgCards) < DeckOfCardsNumber Then
                         LblXY.Text = String.Format("Y1 = {0} X1 = {1}", sender.Location.Y, sender.Location.X)
                         CurrentCard = AddCard(True, -1, True)
                         PbMonton.Location = InitialLocation
@@ -234,7 +234,7 @@ Partial Public Class Tablero
                     ' right after.
                     Img = New Bitmap(ImgTmp)
                 End If
-                ImgTmp.Dispose()
+                ImgTmp?.Dispose()
             Else
                 ' If the deck has no table, the built-in deck is used instead, with its 22 cards,
                 ' so that a card past them is scaled into them.
@@ -319,7 +319,9 @@ Partial Public Class Tablero
         Try
             ' The chosen file is passed to RedimImage with 1024 x 640. Any load failure is caught
             ' and reported below.
-            BackgroundImage = ByteArrayToImage(RedimImage(New Bitmap(FileName), 1024, 640))
+            Using Source As New Bitmap(FileName)
+                BackgroundImage = ByteArrayToImage(RedimImage(Source, 1024, 640))
+            End Using
         Catch
             IoError = True
         End Try
@@ -376,12 +378,12 @@ Partial Public Class Tablero
             Try
                 ' The existing file is overwritten, not appended.
                 My.Computer.FileSystem.WriteAllText(filename, Temp, False)
+                Result = True
             Catch ex As Exception
                 DeleteFile(filename)
                 MsgBox(String.Format(My.Resources.Text.SAVING_ERROR, ""), MsgBoxStyle.Critical)
                 ErrorLog(ex)
             End Try
-            Result = True
         End If
         Return Result
     End Function
@@ -432,7 +434,10 @@ Partial Public Class Tablero
             For Each Row As DataRow In DS.Rows
                 ' Each card image is embedded as a base64 data URI sized like the pile, so the
                 ' page needs no extra files.
-                Dim MyImage As String = Convert.ToBase64String(RedimImage(ByteArrayToImage(CType(Row("IMAGEN"), Byte())), PbMonton.Width, PbMonton.Height))
+                Dim MyImage As String
+                Using CardImage As Image = ByteArrayToImage(CType(Row("IMAGEN"), Byte()))
+                    MyImage = Convert.ToBase64String(RedimImage(CardImage, PbMonton.Width, PbMonton.Height))
+                End Using
                 Dim Atrib() As String = ProcessText(Row, Contador)
                 Data = Data & String.Format("<h2>{0}</h2>{1}
                             <p>{2}</p>{3}

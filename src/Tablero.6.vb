@@ -196,6 +196,8 @@ Partial Public Class Tablero
         Else
             MsgBox(My.Resources.Text.EMAIL_OK, vbOKOnly Or vbInformation)
         End If
+        ' The message (with its attachment and pictures) and the client are released once the send ends.
+        CType(e.UserState, MailMessage).Dispose() : CType(sender, SmtpClient).Dispose()
 
     End Sub
 
@@ -278,7 +280,7 @@ Partial Public Class Tablero
             AddHandler SmtpMail.SendCompleted, AddressOf SendCompletedCallback
             ' SendAsync returns at once. Failures during delivery come back in
             ' SendCompletedCallback through e.Error, not in the Catch below.
-            SmtpMail.SendAsync(eMail, My.Application.Info.ProductName)
+            SmtpMail.SendAsync(eMail, eMail)
         Catch ex As Exception
             MsgBox(My.Resources.Text.EMAIL_ERROR & vbNewLine, vbCritical Or vbOKOnly)
             ErrorLog(ex)

@@ -218,7 +218,7 @@ Partial Public Class Tablero
         With Selection
             .Mode = Selection.Modes.Share
             If .ShowDialog() = DialogResult.Cancel Then
-                .Dispose() : Exit Sub
+                .Dispose() : RestoreMark() : Exit Sub
             End If
             ' The first character of the selection picks the share option; any other character
             ' does nothing, and an empty selection fails in Substring.
@@ -664,8 +664,9 @@ Partial Public Class Tablero
         Dim Ttif As New TXI(Nothing)
         LoadFile = Ttif.ReadText(FileName)
         If LoadFile Then
-            ' Only "RUN" loads as a reading; any other MODE value loads the board in design mode.
-            ChangeMode(If(Ttif.Tables("MODE").Rows(0).Items(0) = "RUN", Modes.Open, Modes.Design))
+            ' A board saved while dealt ("RUN") or opened ("OPEN") loads as a reading; any other MODE
+            ' value loads the board in design mode.
+            ChangeMode(If(Ttif.Tables("MODE").Rows(0).Items(0) = "RUN" Or Ttif.Tables("MODE").Rows(0).Items(0) = "OPEN", Modes.Open, Modes.Design))
             For Each row In Ttif.Tables(0).Rows
                 ' Las cartas estan ordenadas respecto a la posición en el archivo
                 Dim pbImagen = AddCard(False, -1, True)

@@ -98,8 +98,9 @@ Partial Public Class Tablero
         ' No modificar el tamaño real; las coordenadas estan normalizadas para 1280x1024.
         If Percent > 0 Then
             If Save Then
-                X = X + (X * Percent / 100)
-                Y = Y + (Y * Percent / 100)
+                ' The inverse of the scaling down below, so a saved point is laid again where it was.
+                X = X * 100 / (100 - Percent)
+                Y = Y * 100 / (100 - Percent)
             Else
                 X = X - (X * Percent / 100)
                 Y = Y - (Y * Percent / 100)

@@ -349,7 +349,8 @@ Public Class Table
     'Get a specific Row by its index and name of the column
     Public Function Rows(ColumnName As String) As Object
         For index As Integer = 0 To Columns.Count - 1
-            If Columns(index).Name = ColumnName Then Return Columns(index).Value
+            ' The value in that column of the row chosen by the last Items(RowIndex, ...) call.
+            If Columns(index).Name = ColumnName Then Return Rows(_CurrentRowIndex).Items(index)
         Next
         Return Nothing
     End Function
@@ -602,8 +603,8 @@ Public Class TXI
                     strText = strText & vbCrLf
                 Next
             Next
-            ' Trim drops the line break after the last row.
-            My.Computer.FileSystem.WriteAllText(filename, strText.Trim, True)
+            ' TrimEnd drops the line break after the last row; an empty header line stays.
+            My.Computer.FileSystem.WriteAllText(filename, strText.TrimEnd, True)
             strText = Nothing
         Catch ex As Exception
             bRslt = False
@@ -617,9 +618,11 @@ Public Class TXI
         'Verify if the file and path exist
         If Not My.Computer.FileSystem.FileExists(file) Then Return False
         ' verify if the file already exist and read all the lines in the text file
-        Dim lines() As String = My.Computer.FileSystem.ReadAllText(file).Trim.Split(CChar(vbCrLf))
+        ' Only the end is trimmed, so an empty header line is still the first line.
+        Dim lines() As String = My.Computer.FileSystem.ReadAllText(file).TrimEnd.Split(CChar(vbCrLf))
         _HeaderID = lines(0).Replace(vbCrLf, "").Trim
-        _Tables.Initialize()
+        ' The tables read replace any already held.
+        _Tables = {}
         Dim table As Table = Nothing 'Temp Storage of the table information while read the text file and build the table structure
         For index As Integer = 1 To lines.Count - 1
             lines(index) = lines(index).Replace(vbCrLf, "").Trim
@@ -629,8 +632,6 @@ Public Class TXI
                 Dim TableName As String = lines(index).Substring(lines(index).IndexOf("TABLE ") + "TABLE ".Length)
                 Dim withoutcolumns As Boolean = TableName.Contains("WITHOUTCOLUMNS")
                 If withoutcolumns Then TableName = TableName.Replace("WITHOUTCOLUMNS ", "")
-                ' Tables read here are added to any already held, so a name already present makes
-                ' AddTable throw.
                 table = AddTable(TableName)
                 table.WithOutColumns = withoutcolumns
                 'add the columns to the table
@@ -659,11 +660,11 @@ Public Class TXI
             Return "NUMBER"
         ElseIf TypeName(Value) = "String" Then
             Return "TEXT"
-        ElseIf TypeName(Value) = "Image" Then
+        ElseIf TypeOf Value Is Image Then
             Return "IMAGE"
         ElseIf TypeName(Value) = "Date" Then
             Return "DATE"
-        ElseIf TypeName(Value) = "Time" Then
+        ElseIf TypeName(Value) = "TimeSpan" Then
             Return "TIME"
         Else : Return "SPECIAL"
         End If

@@ -17,4 +17,26 @@ Public Class ConfigTests
         Assert.Equal("http://127.0.0.1:8080/software/help/tarot3/", cfg.GetFolder(DynamicConfig.FolderType.Help))
     End Sub
 
+    ' A download that fails (the web site out of reach) leaves no empty cfg for the next start to read.
+    <Fact>
+    Public Sub FailedDownloadLeavesNoCfg()
+        Dim Left = Path.GetTempFileName()
+        Dim Finish = GetType(DynamicConfig).GetMethod("DownLoadFinish", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Finish.Invoke(New DynamicConfig(), {Nothing, New ComponentModel.AsyncCompletedEventArgs(New Net.WebException(), False, Left)})
+        Assert.False(File.Exists(Left))
+    End Sub
+
+    ' Started from another folder (a shortcut, a reading opened from its folder), the program still reads the
+    ' cfg kept beside it.
+    <Fact>
+    Public Sub CfgBesideTheProgramIsReadFromAnotherWorkingFolder()
+        Dim WorkFolder = Environment.CurrentDirectory
+        Environment.CurrentDirectory = Path.GetTempPath()
+        Try
+            Assert.Equal("tarot3@localhost", New DynamicConfig().Email)
+        Finally
+            Environment.CurrentDirectory = WorkFolder
+        End Try
+    End Sub
+
 End Class

@@ -66,6 +66,21 @@ Public Class DatabaseTests
     End Sub
 
     <Fact>
+    Public Sub UndecodableCardPictureGivesTheDefaultCard()
+        Dim Deck = Board.GetDataTable("CLUDUS TRIUMPHORUM", Nothing, True)
+        Deck.TableName = "CMY DECK"
+        Deck.PrimaryKey = {Deck.Columns(0)}
+        Deck.Rows(1)("IMAGEN") = New Byte() {1, 2, 3}
+        Assert.True(Board.SqlCreateTable(Deck) AndAlso Board.SqlInsertRows(Deck, Deck.Rows))
+        Assert.NotNull(Board.GetCardImage("MY DECK", 0))
+    End Sub
+
+    <Fact>
+    Public Sub DatabaseWithoutANameIsNotFound()
+        Assert.False(Board.CheckDataBaseFile(Nothing, False))
+    End Sub
+
+    <Fact>
     Public Sub SaveDataWritesAnEditedRow()
         Dim Spread = Board.GetDataTable("TTRES CARTAS")
         Dim Untouched = Spread.Rows(0)("EXPLICACION")

@@ -207,11 +207,26 @@ Public Class DealTests
 
     <Fact>
     Public Sub CardLocationScalesBothWays()
-        ' Positions are stored for 1280x1024: on a screen 20 % smaller they are laid 20 % nearer, and saved 20 % farther.
+        ' Positions are stored for 1280x1024: on a screen 20 % smaller they are laid 20 % nearer, and a laid
+        ' position is saved back where it was stored.
         GetType(Tablero).GetProperty("Percent", Hidden).SetValue(Board, 20)
         Dim Locate = GetType(Tablero).GetMethod("CardLocation", Hidden)
         Assert.Equal(New Point(400, 320), Locate.Invoke(Board, {500, 400, False}))
-        Assert.Equal(New Point(600, 480), Locate.Invoke(Board, {500, 400, True}))
+        Assert.Equal(New Point(500, 400), Locate.Invoke(Board, {400, 320, True}))
+    End Sub
+
+    <Fact>
+    Public Sub DealtCardSlidesTowardsItsPlaceInEveryDirection()
+        ' From the pile to a place above it on the left, then above it on the right: the steps lie between the ends.
+        Dim Card As New PictureBox
+        Dim Steps As New List(Of Point)
+        AddHandler Card.LocationChanged, Sub() Steps.Add(Card.Location)
+        For Each Place In {New Point(100, 100), New Point(900, 300)}
+            Steps.Clear()
+            GetType(Tablero).GetMethod("Bresenham", Hidden).Invoke(Board, {Card, 500, 500, Place.X, Place.Y})
+            Assert.Equal(Place, Steps.Last())
+            Assert.True(Steps.Where(Function(p) p.X > Math.Min(500, Place.X) AndAlso p.X < Math.Max(500, Place.X) AndAlso p.Y > Place.Y AndAlso p.Y < 500).Count() >= 5)
+        Next
     End Sub
 
     <Fact>

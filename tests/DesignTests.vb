@@ -158,6 +158,51 @@ Public Class DesignTests
     End Sub
 
     <Fact>
+    Public Sub RepeatedPictureAddedAfterADeletionIsTheOneSkipped()
+        Dim Files = {Picture(Color.Black), Picture(Color.Gray), Picture(Color.White)}
+        Dim Form As Import = DefaultForm("Import")
+        Form.Show()
+        Form.ChkIgnoreRepeat.Checked = False
+        For Each F In Files
+            Invoke(Form, "AddCard", F)
+        Next
+        ' The second card deleted from its menu, the first picture added again, then repeated pictures skipped.
+        GetType(Import).GetProperty("PicSelected", Flags).SetValue(Form, 1)
+        Invoke(Form, "MnuCardsDelete_Click", Form.MnuCardDelete, EventArgs.Empty)
+        Invoke(Form, "AddCard", Files(0))
+        Form.ChkIgnoreRepeat.Checked = True
+        Assert.Equal(2, Form.PnlImages.Controls.Count)
+        Using White As New Bitmap(Files(2))
+            Assert.Equal(100, Common.CompareImage(White, CType(CType(Form.PnlImages.Controls(1), PictureBox).Image, Bitmap)))
+        End Using
+        Form.Close()
+        For Each F In Files
+            File.Delete(F)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub OnlyACardIsDroppedOnACard()
+        Dim Form As Import = DefaultForm("Import")
+        For Each Dropped In {New DataObject(DataFormats.FileDrop, {"card.png"}), New DataObject(New PictureBox)}
+            Dim Drag As New DragEventArgs(Dropped, 0, 0, 0, DragDropEffects.All, DragDropEffects.None)
+            Invoke(Form, "PbBackCard_DragEnter", Form.PbBackCard, Drag)
+            Assert.Equal(Dropped.GetDataPresent(GetType(PictureBox)), Drag.Effect = DragDropEffects.Move)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub DeleteWithNothingSelectedDeletesNothing()
+        Dim List As Selection = DefaultForm("Selection")
+        List.Mode = Selection.Modes.DeckOfCards
+        List.Show()
+        List.LstData.ClearSelected()
+        Invoke(List, "BtnDelete_Click", List.BtnDelete, EventArgs.Empty)
+        Assert.Contains("Ludus Triumphorum", List.LstData.Items.Cast(Of String))
+        List.Close()
+    End Sub
+
+    <Fact>
     Public Sub ImportFromTheDeckListListsTheNewDeck()
         Dim Files = Enumerable.Range(0, 22).Select(Function(i) Picture(Color.FromArgb(i * 10, 0, 0))).ToArray()
         Dim Pressed = False, Listed As String() = Nothing
@@ -165,7 +210,7 @@ Public Class DesignTests
         ' name in the Import form, then the list, shown again, is read and closed.
         Using Answerer As New Windows.Forms.Timer With {.Interval = 200}
             AddHandler Answerer.Tick, Sub()
-                                          For Each Frm In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso f.Visible).ToArray()
+                                          For Each Frm In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso f.Visible AndAlso f.Opacity > 0).ToArray()
                                               If TypeOf Frm Is Import Then
                                                   For Each F In Files
                                                       Invoke(Frm, "AddCard", F)

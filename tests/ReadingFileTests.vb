@@ -113,6 +113,12 @@ Public Class ReadingFileTests
         Assert.Equal(Dealt, Tags(Started))
         Assert.Equal({-1, -1}, Tags(Started).Skip(1))
         Assert.Equal(Places, Layout(Started))
+
+        ' Kept again from the board laid as a reading, it comes back as a reading again.
+        Invoke(Started, "Tablero_FormClosing", Started, New FormClosingEventArgs(CloseReason.UserClosing, False))
+        Dim Restarted = NewBoard()
+        Assert.True(CBool(Invoke(Restarted, "LoadFile", Kept)))
+        Assert.Equal(Tablero.Modes.Open, Restarted.Mode)
     End Sub
 
     <Fact>

@@ -30,6 +30,41 @@ Public Class TxiTests
     End Sub
 
     <Fact>
+    Public Sub TextWithoutHeaderReadsBack()
+        Dim file = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".lts")
+        Dim saved As New TXI()
+        saved.AddTable("DATA").AddColumns("X Number Y Number")
+        saved.Tables("DATA").AddRow(10, 20)
+        Assert.True(saved.SaveAsText(file))
+
+        Dim read As New TXI()
+        Assert.True(read.ReadText(file))
+        IO.File.Delete(file)
+        Assert.Equal("", read.HeaderID)
+        Assert.Equal("20", read.Tables("DATA").Items(0, "Y"))
+    End Sub
+
+    <Fact>
+    Public Sub RowsByColumnGivesTheChosenRowAndAReadReplacesTheTables()
+        Dim file = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".lts")
+        Dim saved As New TXI("TAROT TEST")
+        saved.AddTable("DATA").AddColumns("X Number Y Number")
+        saved.Tables("DATA").AddRow(10, 20)
+        saved.Tables("DATA").AddRow(30, 40)
+        Assert.True(saved.SaveAsText(file))
+
+        Dim read As New TXI()
+        Assert.True(read.ReadText(file))
+        Dim back = read.Tables("DATA")
+        Assert.Equal("30", back.Items(1, "X"))
+        Assert.Equal("40", back.Rows("Y"))
+        ' The same file read again, as a reload does.
+        Assert.True(read.ReadText(file))
+        IO.File.Delete(file)
+        Assert.Equal(1, read.Count)
+    End Sub
+
+    <Fact>
     Public Sub UnknownTypeAndMissingColumnThrow()
         Assert.Throws(Of Exception)(Function() Data.TextToType("COLOUR"))
         Dim table As New Table("CARDS")

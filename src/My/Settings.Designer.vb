@@ -149,7 +149,7 @@ Namespace My
         
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("vbNullString")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
         Public Property User() As String
             Get
                 Return CType(Me("User"),String)
