@@ -206,6 +206,43 @@ Public Class DealTests
     End Sub
 
     <Fact>
+    Public Sub ShowModeRefusesMorePicturesThanCardsLeft()
+        Dim Deck = Board.GetDataTable("CLUDUS TRIUMPHORUM")
+        Deck.TableName = "CMI BARAJA"
+        Deck.PrimaryKey = {Deck.Columns(0)}
+        Assert.True(Board.SqlCreateTable(Deck) AndAlso Board.SqlInsertRows(Deck, Deck.Rows))
+        Board.ChangeCardsDeck("MI BARAJA")
+        Board.Mode = Tablero.Modes.Show
+        Dim Reading = CType(Forms.Reading, Reading)
+        Reading.Show()
+        Reading.CartaBindingNavigator.MoveLastItem.PerformClick()
+        ' Two pictures chosen in the file dialog on the last card, and each message box answered and read.
+        Dim Files = {Path.GetTempFileName(), Path.GetTempFileName()}
+        Dim Messages As New List(Of String)
+        Using Answerer As New Windows.Forms.Timer With {.Interval = 200}
+            AddHandler Answerer.Tick, Sub()
+                                          For Each Frm In Application.OpenForms.Cast(Of Form).ToArray()
+                                              If Frm.GetType().Name = "MessageBoxForm" Then
+                                                  Messages.Add(CStr(Frm.GetType().GetField("msgbox_text", Hidden).GetValue(Frm)))
+                                                  Frm.Close()
+                                              ElseIf Frm.GetType().Name = "DialogForm" Then
+                                                  Dim Dialog = Frm.GetType().GetField("owner", Hidden).GetValue(Frm)
+                                                  CType(GetType(FileDialog).GetField("fileNameComboBox", Hidden).GetValue(Dialog), ComboBox).Text = String.Join(" ", Files.Select(Function(f) $"""{f}"""))
+                                                  Frm.Controls.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
+                                              End If
+                                          Next
+                                      End Sub
+            Answerer.Start()
+            Reading.BtnChangeImage.PerformClick()
+        End Using
+        Reading.Close()
+        For Each F In Files
+            File.Delete(F)
+        Next
+        Assert.Equal({My.Resources.Text.READING_CHANGE_IMAGE}, Messages)
+    End Sub
+
+    <Fact>
     Public Sub CardLocationScalesBothWays()
         ' Positions are stored for 1280x1024: on a screen 20 % smaller they are laid 20 % nearer, and a laid
         ' position is saved back where it was stored.
