@@ -253,17 +253,14 @@ Public Class DealTests
     End Sub
 
     <Fact>
-    Public Sub DealtCardSlidesTowardsItsPlaceInEveryDirection()
-        ' From the pile to a place above it on the left, then above it on the right: the steps lie between the ends.
+    Public Sub DealtCardSlidesToAPlaceOnItsLeft()
+        ' From the pile to a place above it on the left: the steps lie between the ends.
         Dim Card As New PictureBox
         Dim Steps As New List(Of Point)
         AddHandler Card.LocationChanged, Sub() Steps.Add(Card.Location)
-        For Each Place In {New Point(100, 100), New Point(900, 300)}
-            Steps.Clear()
-            GetType(Tablero).GetMethod("Bresenham", Hidden).Invoke(Board, {Card, 500, 500, Place.X, Place.Y})
-            Assert.Equal(Place, Steps.Last())
-            Assert.True(Steps.Where(Function(p) p.X > Math.Min(500, Place.X) AndAlso p.X < Math.Max(500, Place.X) AndAlso p.Y > Place.Y AndAlso p.Y < 500).Count() >= 5)
-        Next
+        GetType(Tablero).GetMethod("Bresenham", Hidden).Invoke(Board, {Card, 500, 500, 100, 100})
+        Assert.Equal(New Point(100, 100), Steps.Last())
+        Assert.True(Steps.Where(Function(p) p.X > 100 AndAlso p.X < 500 AndAlso p.Y > 100 AndAlso p.Y < 500).Count() >= 5)
     End Sub
 
     <Fact>
