@@ -187,8 +187,8 @@ Public Class DealTests
         Assert.Equal(Tablero.Modes.Run, Board.Mode)
     End Sub
 
-    <Fact>
-    Public Sub ShowModeSavesAnEditedMeaningOfAUserDeck()
+    ''' <summary>A user deck, as Import makes it from the built-in one, chosen and shown as the Show cards button does.</summary>
+    Private Function ShowUserDeck() As Reading
         Dim Deck = Board.GetDataTable("CLUDUS TRIUMPHORUM")
         Deck.TableName = "CMI BARAJA"
         Deck.PrimaryKey = {Deck.Columns(0)}
@@ -197,6 +197,12 @@ Public Class DealTests
         Board.Mode = Tablero.Modes.Show
         Dim Reading = CType(Forms.Reading, Reading)
         Reading.Show()
+        Return Reading
+    End Function
+
+    <Fact>
+    Public Sub ShowModeSavesAnEditedMeaningOfAUserDeck()
+        Dim Reading = ShowUserDeck()
         Reading.CartaBindingNavigator.MoveNextItem.PerformClick()
         ' Typed into the meaning box, then the navigator's save button: the text reaches the deck's table.
         Reading.TxtSignificado.Text = "Nuevo comienzo."
@@ -207,14 +213,7 @@ Public Class DealTests
 
     <Fact>
     Public Sub ShowModeRefusesMorePicturesThanCardsLeft()
-        Dim Deck = Board.GetDataTable("CLUDUS TRIUMPHORUM")
-        Deck.TableName = "CMI BARAJA"
-        Deck.PrimaryKey = {Deck.Columns(0)}
-        Assert.True(Board.SqlCreateTable(Deck) AndAlso Board.SqlInsertRows(Deck, Deck.Rows))
-        Board.ChangeCardsDeck("MI BARAJA")
-        Board.Mode = Tablero.Modes.Show
-        Dim Reading = CType(Forms.Reading, Reading)
-        Reading.Show()
+        Dim Reading = ShowUserDeck()
         Reading.CartaBindingNavigator.MoveLastItem.PerformClick()
         ' Two pictures chosen in the file dialog on the last card, and each message box answered and read.
         Dim Files = {Path.GetTempFileName(), Path.GetTempFileName()}
