@@ -648,8 +648,8 @@ Partial Public Class Tablero
                 tb.AddRow({ImgCards(i).Location.X, ImgCards(i).Location.Y, ImgCards(i).Tag})
             Next
 
-            ' Guardar estado de las cartas, boca arriba o abajo
-            .AddTable("MODE", True).AddRow({Me.Mode.ToString.ToUpper})
+            ' Guardar estado de las cartas, boca arriba o abajo, y la tirada que da sus textos
+            .AddTable("MODE", True).AddRow({Me.Mode.ToString.ToUpper, Spread})
 
         End With
 
@@ -667,6 +667,9 @@ Partial Public Class Tablero
             ' A board saved while dealt ("RUN") or opened ("OPEN") loads as a reading; any other MODE
             ' value loads the board in design mode.
             ChangeMode(If(Ttif.Tables("MODE").Rows(0).Items(0) = "RUN" Or Ttif.Tables("MODE").Rows(0).Items(0) = "OPEN", Modes.Open, Modes.Design))
+            ' The spread kept beside the mode gives the positions their texts; a file kept without
+            ' it leaves the spread as it is.
+            If Ttif.Tables("MODE").Rows(0).ItemsCount > 1 Then Spread = Ttif.Tables("MODE").Rows(0).Items(1)
             For Each row In Ttif.Tables(0).Rows
                 ' Las cartas estan ordenadas respecto a la posición en el archivo
                 Dim pbImagen = AddCard(False, -1, True)

@@ -110,6 +110,7 @@ Public Class ReadingFileTests
         Dim Started = NewBoard()
         Assert.True(CBool(Invoke(Started, "LoadFile", Kept)))
         Assert.Equal(Tablero.Modes.Open, Started.Mode)
+        Assert.Equal("TRES CARTAS", Started.Spread)
         Assert.Equal(Dealt, Tags(Started))
         Assert.Equal({-1, -1}, Tags(Started).Skip(1))
         Assert.Equal(Places, Layout(Started))
