@@ -1,6 +1,5 @@
 Option Explicit On
 Option Infer Off
-Imports Common
 
 Partial Public Class Tablero
     Inherits Form

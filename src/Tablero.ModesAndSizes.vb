@@ -11,8 +11,6 @@ Partial Public Class Tablero
         Show
         Open
     End Enum
-#Disable Warning CC0044 ' Make field 'Cfg' read-only if needed.
-#Enable Warning CC0044 ' Make field 'Cfg' read-only if needed.
 
     ''' <summary>
     ''' Builds one row per card in ImgCards order, pairing the spread position text with the card's

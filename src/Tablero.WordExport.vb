@@ -2,7 +2,6 @@ Option Explicit On
 Option Infer Off
 Imports DocumentFormat.OpenXml.Packaging
 Imports W = DocumentFormat.OpenXml.Wordprocessing
-Imports Common
 
 Partial Public Class Tablero
     Inherits Form

@@ -4,12 +4,8 @@ Option Infer On
 Imports System.IO
 Imports System.IO.Path
 Imports Microsoft.VisualBasic.FileIO
-Imports Common.ConstantValues.Tarot.relatedToDB
 Imports System.Data.SqlClient
-Imports Common
-Imports MiscFunctions
 Imports System.Drawing.Drawing2D
-Imports TaComun
 Imports System.Deployment.Application
 Imports System.Drawing.Text
 Imports System.Management
