@@ -1,6 +1,6 @@
 Public NotInheritable Class AboutTarot
 
-    Private Sub AboutBox1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub AboutTarot_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Inicializar el texto con la información de la versión del ensamblado.
         Dim ApplicationTitle As String
         If My.Application.Info.Title IsNot "" Then

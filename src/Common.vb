@@ -412,7 +412,7 @@ Module Common
         ''' As the default property, an instance can be indexed directly with a FolderType to get
         ''' the same path as GetFolder.
         ''' </summary>
-        Default ReadOnly Property def(ByVal FolderType As FolderType, Optional Web As Boolean = True, Optional FullPath As Boolean = True) As Object
+        Default ReadOnly Property FolderPath(ByVal FolderType As FolderType, Optional Web As Boolean = True, Optional FullPath As Boolean = True) As Object
             Get
                 Return GetFolder(FolderType, Web, FullPath)
             End Get

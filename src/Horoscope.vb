@@ -28,7 +28,7 @@ Public Class Horoscope
     End Function
 
     ''' <summary>Planet or element of a major arcanum; empty for any other card.</summary>
-    Public Function Sign2(Card As Integer) As String()
+    Public Function PlanetOrElement(Card As Integer) As String()
         Return Attribution(Card, False)
     End Function
 

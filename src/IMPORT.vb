@@ -10,9 +10,9 @@ Public Class Import
 
     Private Sub BtnCards_Click(sender As Object, e As EventArgs) Handles BtnCards.Click
         'OBTENER ARCHIVOS
-        Dim huge as New OpenFileDialog With {.Title = My.Resources.TEXT.IMPORT_TITLE_FRONTCARD, .Filter = My.Resources.TEXT.IMPORT_FILTER, .AddExtension = True, .Multiselect = True}
-        Dim bl = huge.ShowDialog
-        Dim FileCount = huge.FileNames.Count
+        Dim CardsSelector as New OpenFileDialog With {.Title = My.Resources.TEXT.IMPORT_TITLE_FRONTCARD, .Filter = My.Resources.TEXT.IMPORT_FILTER, .AddExtension = True, .Multiselect = True}
+        Dim bl = CardsSelector.ShowDialog
+        Dim FileCount = CardsSelector.FileNames.Count
         'SI NO SELECCIONO NINGUNO, SALIR DE LA RUTINA
         If FileCount = 0 Then Exit Sub
         'INDICAR EL MEDO DE ESPERA
@@ -24,17 +24,17 @@ Public Class Import
         ' The label's Tag stores its text so it can be restored after the progress display.
         LblMessage.Tag = LblMessage.Text 'GUARDAR EL ULTIMO TEXTO
         Dim i as Integer = 1
-        For Each Item As String In huge.FileNames
+        For Each Item As String In CardsSelector.FileNames
             If AddCard(Item) Then Counter += 1
             ' Shows progress as a rounded percentage. For example, file 3 of 22 gives 300/22 =
             ' 13.6, which is shown as 14 %.
-            LblMessage.Text = $"{CInt(i * CInt(100) / CInt(huge.FileNames.Count))} %"
+            LblMessage.Text = $"{CInt(i * CInt(100) / CInt(CardsSelector.FileNames.Count))} %"
             i += 1
         Next Item
         LblMessage.Text = CStr(LblMessage.Tag) 'RECUPERAR EL ULTIMO TEXTO
         PnlImages.Invalidate()
         'PONER LA CONFIGURACION PREVIAMENTE ESTABLECIDA
-        huge.Dispose()
+        CardsSelector.Dispose()
         Me.Cursor = Cursors.Default
         'SI NO SE PUDIERON IMPORTAR TODOS LOS ARCHIVOS SELECCIONADOS
         If FileCount - Counter <> 0 Then
@@ -210,7 +210,7 @@ Public Class Import
         f.Dispose() : Br.Dispose() : P.Dispose()
     End Sub
 
-    Private Sub Import2_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub Import_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Icon = Tablero.Icon
         Language.ChangeLocaleCultureRunTime(Me, Nothing, ToolTip1, True)
         LblMessage.Text = My.Resources.Text.IMPORT_MESSAGE_BEFORE
@@ -324,12 +324,12 @@ Public Class Import
         Return DoIt
     End Function
 
-    Private Sub Import2_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub Import_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         FreeImages()
         PnlImages.Controls.Clear()
     End Sub
 
-    Private Sub Import2_KeyUp(sender As Object, e As KeyEventArgs) Handles Me.KeyUp
+    Private Sub Import_KeyUp(sender As Object, e As KeyEventArgs) Handles Me.KeyUp
         If e.KeyCode = Keys.Escape Then DialogResult = DialogResult.Cancel
     End Sub
 

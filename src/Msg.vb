@@ -3,10 +3,10 @@ Option Explicit On
 Public Class Msg
 
     Private Sub TmrEffect_Tick(sender As Object, e As EventArgs) Handles TmrEffect.Tick
-        If Me.Img.Right > Me.Width - 14 Then Me.Step1 = -Me.Step1
-        Me.Img.Location = New Point(Me.Img.Location.X + Me.Step1, Me.Img.Location.Y)
+        If Me.Img.Right > Me.Width - 14 Then Me.StepX = -Me.StepX
+        Me.Img.Location = New Point(Me.Img.Location.X + Me.StepX, Me.Img.Location.Y)
         Application.DoEvents()
-        If Me.Img.Location.X < Me.Img.Tag.X Then Me.Step1 = -Me.Step1
+        If Me.Img.Location.X < Me.Img.Tag.X Then Me.StepX = -Me.StepX
     End Sub
 
     Private Sub Msg_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
@@ -15,7 +15,7 @@ Public Class Msg
         e.Cancel = sender.Name <> Me.Name
     End Sub
 
-    Private Step1 As Integer = 0
+    Private StepX As Integer = 0
 
     Private Sub Msg_TextChanged(sender As Object, e As EventArgs) Handles Me.TextChanged
         Me.lblText.Text = Me.Text
@@ -25,7 +25,7 @@ Public Class Msg
         ' The start position is the left bounce limit, and each tick moves the card by its own
         ' width.
         Me.Img.Tag = Me.Img.Location
-        Me.Step1 = Me.Img.Width
+        Me.StepX = Me.Img.Width
         Me.TmrEffect.Start()
 
     End Sub

@@ -10,7 +10,7 @@ Public Class Publish
 
 #Region "Listeners"
 
-    Private Sub ChkNoLogin_CheckedChanged(sender As Object, e As EventArgs) Handles ChkAnonymousLogin.CheckedChanged
+    Private Sub ChkAnonymousLogin_CheckedChanged(sender As Object, e As EventArgs) Handles ChkAnonymousLogin.CheckedChanged
         If Me.ChkAnonymousLogin.Checked Then
             Me.LblUserName.Visible = False
             Me.TxtUserName.Visible = False

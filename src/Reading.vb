@@ -82,7 +82,7 @@ Public Class Reading
         Visible = True
     End Sub
 
-    Private Sub FrmTirada_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub Reading_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         If Tablero.Mode = Tablero.Modes.Design AndAlso Not Saved Then
             ' Answering No keeps the form open. Yes saves the definitions through the position
             ' save button.
@@ -371,7 +371,7 @@ Public Class Reading
         ' An empty list shows "?". Signs are listed one per line.
         LblSign.Text = If(MySignList.Length > 0, String.Join(vbCrLf, MySignList), "?")
 
-        MySignList = MySign.Sign2(CardNumber)
+        MySignList = MySign.PlanetOrElement(CardNumber)
         LblSign2.Text = If(MySignList.Length > 0, String.Join(vbCrLf, MySignList), "?")
     End Sub
     Private Sub CartaBindingNavigator_RefreshItems(sender As Object, e As EventArgs) Handles CartaBindingNavigator.RefreshItems

@@ -25,7 +25,7 @@ Public Class Selection
 #End Region
 
 #Region "Mouse Point"
-    Private FirsTime As Boolean = False
+    Private FirstTime As Boolean = False
 #End Region
 
 #Region "Form Event"
@@ -61,10 +61,10 @@ Public Class Selection
 
         If (Me.Mode <> Modes.Share) Then
             LoadItems()
-            FirsTime = True
+            FirstTime = True
             ' Delete starts disabled when the spread or deck in use is predefined.
             BtnDelete.Enabled = Not Tablero.IsPredefined(If(Me.Mode = Selection.Modes.Spread, Tablero.Spread, Tablero.DeckOfCardsName))
-            FirsTime = False
+            FirstTime = False
         End If
         Me.Focus()
         LstData.Focus()
@@ -99,7 +99,7 @@ Public Class Selection
     End Sub
 
     Private Sub LstData_SelectedValueChanged(sender As Object, e As EventArgs) Handles LstData.SelectedValueChanged
-        If FirsTime Then Exit Sub
+        If FirstTime Then Exit Sub
         With Me.LstData
             If .SelectedIndex <> -1 Then
                 Me.SelectedText = .Items(.SelectedIndex)

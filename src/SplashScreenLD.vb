@@ -2,7 +2,7 @@ Public NotInheritable Class SplashScreenLD
 
 
 #Region "Métodos de formulario"
-    Private Sub SplashScreen1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub SplashScreenLD_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Set up the dialog text at runtime according to the application's assembly information.  
 
         '¿Hay una titulación localizada?
@@ -49,7 +49,7 @@ Public NotInheritable Class SplashScreenLD
     ''' <summary>
     ''' Closes the splash from any thread by marshalling Close onto its UI thread.
     ''' </summary>
-    Public Sub Close2()
+    Public Sub CloseFromAnyThread()
         Dim d As New CallDelegate(AddressOf Close)
         If Me.InvokeRequired Then
             ' The one-element array holds Nothing to fill CallDelegate's single parameter. Close

@@ -5,7 +5,7 @@ Public Class Stacks
     ''' </summary>
     Public Mount As Integer = -1
     Dim Result As DialogResult
-    Dim Save As Button
+    Dim Highlighted As Button
 
     Private Sub BtnClose_Click(sender As Object, e As EventArgs) Handles BtnClose.Click
         Mount = -1
@@ -41,7 +41,7 @@ Public Class Stacks
     End Sub
 
     Private Sub BtnCenter_MouseHover(sender As Object, e As EventArgs) Handles BtnCenter.MouseHover, BtnLeft.MouseHover, BtnRight.MouseHover
-        Save = sender
+        Highlighted = sender
         sender.FlatAppearance.BorderColor = Color.LimeGreen
     End Sub
 
@@ -71,7 +71,7 @@ Public Class Stacks
 
     Private Sub BtnCenter_GotFocus(sender As Object, e As EventArgs) Handles BtnCenter.GotFocus, BtnLeft.GotFocus, BtnRight.GotFocus
         ' Clears the last highlighted button so only one border stays green.
-        If Not IsNothing(Save) Then BtnCenter_MouseLeave(Save, New EventArgs)
+        If Not IsNothing(Highlighted) Then BtnCenter_MouseLeave(Highlighted, New EventArgs)
         BtnCenter_MouseHover(sender, New EventArgs)
     End Sub
 

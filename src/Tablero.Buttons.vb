@@ -349,14 +349,14 @@ Partial Public Class Tablero
         BtnOpen.Enabled = False
         StatusMessage(String.Format(My.Resources.Text.STATUS_LOADING, My.Computer.FileSystem.GetName(Filename)))
 
-            Dim Ttif As TXI = New TXI(Nothing)
-            If Not Ttif.ReadText(Filename) Then
+            Dim TxiFile As TXI = New TXI(Nothing)
+            If Not TxiFile.ReadText(Filename) Then
                 MsgBox(String.Format(My.Resources.Text.LOAD_SET_ERROR, ""), MsgBoxStyle.Exclamation)
                 BtnOpen.Enabled = True : Exit Sub
             End If
 
             ' Table 1 holds the spread layout and its name; the name of table 0 is the deck.
-            Dim TableSpreadName = Ttif.Tables(1).Name
+            Dim TableSpreadName = TxiFile.Tables(1).Name
 
             ' Si no existe el diseño importarlo, reproducirlo
             ' y salvarlo en la db
@@ -364,7 +364,7 @@ Partial Public Class Tablero
                 If MsgBox(String.Format(My.Resources.Text.DIALOG_IMPORT_DESING, TableSpreadName), MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.Yes Then
 
                     ' Reproducir el diseño para integrarlo a la db
-                    Dim TableSpread = Ttif.Tables(1)
+                    Dim TableSpread = TxiFile.Tables(1)
 
                     Dim ColTableSpread As New DataTable("T" & TableSpreadName)
                     For Each dc In TableSpread.Columns
@@ -406,10 +406,10 @@ Partial Public Class Tablero
             Spread = TableSpreadName
 
             ChangeMode(Modes.Open)
-            ChangeCardsDeck(Ttif.Tables(0).Name)
+            ChangeCardsDeck(TxiFile.Tables(0).Name)
 
             ' Cargar el montón de cartas
-            Dim Montón = Ttif.Tables(1)
+            Dim Montón = TxiFile.Tables(1)
             ' This is the last index, not the count: ten layout rows give 9, and the loop adds ten
             ' cards.
             SpreadPositionsNumber = Montón.Rows.Count - 1
@@ -420,7 +420,7 @@ Partial Public Class Tablero
                 NewCard.Image = GetCardImage(DeckOfCardsName, NewCard.Tag)
             Next
 
-            Ttif.Dispose()
+            TxiFile.Dispose()
             Position = 0 : CurrentCard = ImgCards(0)
 
             CardsShow()
@@ -637,8 +637,8 @@ Partial Public Class Tablero
 
     Private Function SaveFile(Optional FileName As String = Nothing) As String
 
-        Dim Ttif As TXI = New TXI(Nothing)
-        With Ttif
+        Dim TxiFile As TXI = New TXI(Nothing)
+        With TxiFile
             .HeaderID = "Tarot Ludus Triumphorum"
 
             ' Each DATA row holds X, Y and Tag, in the order in which the cards are shown;
@@ -655,22 +655,22 @@ Partial Public Class Tablero
 
         ' With no name given, a new temporary file is used, and its path is returned.
         If IsNothing(FileName) Then FileName = My.Computer.FileSystem.GetTempFileName
-        Ttif.SaveAsText(FileName) : Ttif.Dispose()
+        TxiFile.SaveAsText(FileName) : TxiFile.Dispose()
 
         Return FileName
     End Function
 
     Private Function LoadFile(FileName As String) As Boolean
-        Dim Ttif As New TXI(Nothing)
-        LoadFile = Ttif.ReadText(FileName)
+        Dim TxiFile As New TXI(Nothing)
+        LoadFile = TxiFile.ReadText(FileName)
         If LoadFile Then
             ' A board saved while dealt ("RUN") or opened ("OPEN") loads as a reading; any other MODE
             ' value loads the board in design mode.
-            ChangeMode(If(Ttif.Tables("MODE").Rows(0).Items(0) = "RUN" Or Ttif.Tables("MODE").Rows(0).Items(0) = "OPEN", Modes.Open, Modes.Design))
+            ChangeMode(If(TxiFile.Tables("MODE").Rows(0).Items(0) = "RUN" Or TxiFile.Tables("MODE").Rows(0).Items(0) = "OPEN", Modes.Open, Modes.Design))
             ' The spread kept beside the mode gives the positions their texts; a file kept without
             ' it leaves the spread as it is.
-            If Ttif.Tables("MODE").Rows(0).ItemsCount > 1 Then Spread = Ttif.Tables("MODE").Rows(0).Items(1)
-            For Each row In Ttif.Tables(0).Rows
+            If TxiFile.Tables("MODE").Rows(0).ItemsCount > 1 Then Spread = TxiFile.Tables("MODE").Rows(0).Items(1)
+            For Each row In TxiFile.Tables(0).Rows
                 ' Las cartas estan ordenadas respecto a la posición en el archivo
                 Dim pbImagen = AddCard(False, -1, True)
                 pbImagen.Location = New Point(row.Items(0), row.Items(1))
@@ -684,7 +684,7 @@ Partial Public Class Tablero
             CardsShow(False)
         End If
 
-        Ttif.Dispose()
+        TxiFile.Dispose()
         Return LoadFile
     End Function
 

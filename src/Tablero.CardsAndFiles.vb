@@ -128,7 +128,7 @@ Partial Public Class Tablero
         Dim Min As Integer = Integer.MaxValue
         Dim Max As Integer = Integer.MinValue
         Dim MinRef As Integer = -1
-        Dim Width As Integer
+        Dim NewX As Integer
         For Cnt As Integer = 0 To NumCards - 1
             If ImgCards(Cnt).Location.X < Min Then
                 Min = ImgCards(Cnt).Location.X
@@ -145,24 +145,24 @@ Partial Public Class Tablero
         ' X 300.
         Dim Corrector As Integer = CInt(Centro - ImgCards(MinRef).Location.X + (MenuPanel.Width / 2) + If(MenuTarot.VerticalScroll.Visible, 16, 0))
         For Cnt As Integer = 0 To NumCards - 1
-            Width = ImgCards(Cnt).Location.X + Corrector
-            If Width <> ImgCards(Cnt).Location.X Then
-                ImgCards(Cnt).Location = New Point(Width, ImgCards(Cnt).Location.Y)
+            NewX = ImgCards(Cnt).Location.X + Corrector
+            If NewX <> ImgCards(Cnt).Location.X Then
+                ImgCards(Cnt).Location = New Point(NewX, ImgCards(Cnt).Location.Y)
             End If
         Next
     End Sub
 
     Protected Friend Sub CenterVertical()
         On Error Resume Next
-        ' NumCards is the last index, not the count. Zero or one card leaves the layout unchanged.
-        Dim NumCards As Integer = ArrayCount(ImgCards) - 1
-        If NumCards <= 0 Then
+        ' Zero or one card leaves the layout unchanged.
+        Dim LastCard As Integer = ArrayCount(ImgCards) - 1
+        If LastCard <= 0 Then
             Exit Sub
         End If
         Dim MinRef As Integer = 0
         Dim Min As Integer = ImgCards(MinRef).Top
         Dim Max As Integer = 0
-        For Cnt As Integer = 0 To NumCards
+        For Cnt As Integer = 0 To LastCard
             If ImgCards(Cnt).Top < Min Then
                 Min = ImgCards(Cnt).Top
                 MinRef = Cnt
@@ -173,48 +173,48 @@ Partial Public Class Tablero
         ' 184, so every card moves down by 134.
         Dim Centro As Integer = CInt(((Me.Height - (Max - Min)) / 2) - 16)
         Dim Corrector As Integer = Centro - ImgCards(MinRef).Top
-        For Cnt As Integer = 0 To NumCards
+        For Cnt As Integer = 0 To LastCard
             ImgCards(Cnt).Top += Corrector
         Next
     End Sub
 
     Private Sub AlinearVertical()
-        Dim NumCards As Integer = 0
+        Dim NewY As Integer = 0
         Dim Vertical_Min As Integer = Integer.MaxValue
-        Dim Location_Y1_0 As Integer
+        Dim CardY As Integer
         If IsNothing(CurrentCard) OrElse CurrentCard.Name = PbMonton.Name Then Exit Sub
         ' Cards are named by their 1-based position, so Name - 1 is this card's own index in
         ' ImgCards. The pile's name is not numeric, which is why it is excluded above.
-        Location_Y1_0 = ImgCards(CInt(CDbl(CurrentCard.Name) - 1)).Location.Y
+        CardY = ImgCards(CInt(CDbl(CurrentCard.Name) - 1)).Location.Y
         ' This snaps the card's Y to the largest Y among cards above it. With cards at 40, 120 and
         ' 300 and this card at 200, it moves to 120. With no card above it, it takes the topmost
         ' Y.
         For Cnt As Integer = 0 To ArrayCount(ImgCards) - 1
             Vertical_Min = Math.Min(ImgCards(Cnt).Location.Y, Vertical_Min)
-            If ImgCards(Cnt).Location.Y < Location_Y1_0 Then
-                If NumCards < ImgCards(Cnt).Location.Y Then NumCards = ImgCards(Cnt).Location.Y
+            If ImgCards(Cnt).Location.Y < CardY Then
+                If NewY < ImgCards(Cnt).Location.Y Then NewY = ImgCards(Cnt).Location.Y
             End If
         Next
-        NumCards = Math.Max(NumCards, Vertical_Min)
-        CurrentCard.Location = New Point(CurrentCard.Location.X, NumCards)
+        NewY = Math.Max(NewY, Vertical_Min)
+        CurrentCard.Location = New Point(CurrentCard.Location.X, NewY)
     End Sub
 
     Private Sub AlinearHorizontal()
-        Dim NumCards As Integer = 0
+        Dim NewX As Integer = 0
         Dim Horizontal_Min As Integer = Integer.MaxValue
-        Dim Location_X1_0 As Integer
+        Dim CardX As Integer
         If IsNothing(CurrentCard) OrElse CurrentCard.Name = PbMonton.Name Then Exit Sub
         ' This is the horizontal twin of AlinearVertical. The card takes the largest X among cards
         ' to its left, or the leftmost X if there are none.
-        Location_X1_0 = ImgCards(CInt(CDbl(CurrentCard.Name) - 1)).Location.X
+        CardX = ImgCards(CInt(CDbl(CurrentCard.Name) - 1)).Location.X
         For Cnt As Integer = 0 To ArrayCount(ImgCards) - 1
             Horizontal_Min = Math.Min(ImgCards(Cnt).Location.X, Horizontal_Min)
-            If ImgCards(Cnt).Location.X < Location_X1_0 Then
-                If NumCards < ImgCards(Cnt).Location.X Then NumCards = ImgCards(Cnt).Location.X
+            If ImgCards(Cnt).Location.X < CardX Then
+                If NewX < ImgCards(Cnt).Location.X Then NewX = ImgCards(Cnt).Location.X
             End If
         Next
-        NumCards = Math.Max(NumCards, Horizontal_Min)
-        CurrentCard.Location = New Point(NumCards, CurrentCard.Location.Y)
+        NewX = Math.Max(NewX, Horizontal_Min)
+        CurrentCard.Location = New Point(NewX, CurrentCard.Location.Y)
     End Sub
 
     Protected Friend Function GetCardImage(ByVal DeckName As String, ByVal CardNumber As Integer) As Image
@@ -427,10 +427,10 @@ Partial Public Class Tablero
                & "</div>" _
                & "<div id=" & """" & "content" & """" & ">"
 
-        Using DS As DataTable = Me.GetData
+        Using ReadingTable As DataTable = Me.GetData
             ' Positions are numbered from 1 in the row order returned by GetData.
             Dim Contador As Integer = 1
-            For Each Row As DataRow In DS.Rows
+            For Each Row As DataRow In ReadingTable.Rows
                 ' Each card image is embedded as a base64 data URI sized like the pile, so the
                 ' page needs no extra files.
                 Dim MyImage As String
@@ -490,9 +490,9 @@ Partial Public Class Tablero
                & My.Resources.Text.HTML_SETOFCARD_TEXT & " " & StrConv(Spread, VbStrConv.ProperCase) & " " & My.Resources.Text.HTML_USING_TEXT & " " & StrConv(DeckOfCardsName, VbStrConv.ProperCase) & vbNewLine & vbNewLine
         Info = Nothing
 
-        Using DS As DataTable = Me.GetData
+        Using ReadingTable As DataTable = Me.GetData
             Dim Contador As Integer = 1
-            For Each Row As DataRow In DS.Rows
+            For Each Row As DataRow In ReadingTable.Rows
                 Data = Data & My.Resources.Text.HTML_POSITION_TEXT.PadRight(16) & CStr(Contador) & " - " & StrConv(Row("REPRESENTA").ToString, VbStrConv.ProperCase) & vbNewLine _
                        & My.Resources.Text.HTML_EXPLANATION_TEXT.PadRight(16) & Row("EXPLICACION").ToString & vbNewLine _
                        & My.Resources.Text.HTML_CARD_TEXT.PadRight(16) & StrConv(Row("ARCANO").ToString, VbStrConv.ProperCase) & vbNewLine _

@@ -119,7 +119,7 @@ Partial Public Class Tablero
 #Region "SQL FUNCTIONS"
 
     Private Function TypeToText(ByVal TypeVb As Type, Optional ByVal size As Integer = -1) As String
-        Dim bTypeTrans As String
+        Dim SqlType As String
 
         ' The checks go by substring of the type name, so their order matters: DateTime matches
         ' "Date" before "Time", and UInt16 also matches "Int16".
@@ -127,34 +127,34 @@ Partial Public Class Tablero
 
             ' Strings up to 255 characters map to TEXT, longer ones to MEMO. MaxLength -1 gives a
             ' plain "TEXT", and 300 gives "MEMO(300)".
-            bTypeTrans = IIf(size <= 255, "TEXT", "MEMO")
+            SqlType = IIf(size <= 255, "TEXT", "MEMO")
 
         ElseIf TypeVb.Name.Contains("Int16") Then
-            bTypeTrans = "SMALLINT"
+            SqlType = "SMALLINT"
         ElseIf TypeVb.Name.Contains("Int32") Then
-            bTypeTrans = "INT"
+            SqlType = "INT"
         ElseIf TypeVb.Name.Contains("Int64") Then
-            bTypeTrans = "BIGINT"
+            SqlType = "BIGINT"
         ElseIf TypeVb.Name.Contains("Bool") Then
-            bTypeTrans = "Boolean"
+            SqlType = "Boolean"
         ElseIf TypeVb.Name.Contains("Double") Then
-            bTypeTrans = "FLOAT"
+            SqlType = "FLOAT"
         ElseIf TypeVb.Name.Contains("Date") Then
-            bTypeTrans = "Date"
+            SqlType = "Date"
         ElseIf TypeVb.Name.Contains("Time") Then
-            bTypeTrans = "TIME"
+            SqlType = "TIME"
         ElseIf TypeVb.Name.Contains("Object") Then
-            bTypeTrans = "BINARY"
+            SqlType = "BINARY"
         ElseIf TypeVb.Name.Contains("Byte") Then
-            bTypeTrans = "OLEOBJECT"
+            SqlType = "OLEOBJECT"
         Else
-            bTypeTrans = TypeVb.Name
-            MsgBox("Unknown " + bTypeTrans)
+            SqlType = TypeVb.Name
+            MsgBox("Unknown " + SqlType)
         End If
 
-        If size <> -1 Then bTypeTrans &= String.Format("({0})", size)
+        If size <> -1 Then SqlType &= String.Format("({0})", size)
 
-        Return bTypeTrans
+        Return SqlType
     End Function
 
     Public Function SqlCreateTable(ByVal Table As DataTable, Optional ByVal Delete As Boolean = False) As Boolean
@@ -449,7 +449,7 @@ Partial Public Class Tablero
                 pCarta.Location = New Point(x, y)
                 ' DoEvents between steps repaints the card so the slide is visible.
                 My.Application.DoEvents()
-                Sleep2(5)
+                ScaledSleep(5)
 
             Loop
         Else
@@ -470,7 +470,7 @@ Partial Public Class Tablero
 
                 pCarta.Location = New Point(x, y)
                 My.Application.DoEvents()
-                Sleep2(5)
+                ScaledSleep(5)
 
             Loop
         End If

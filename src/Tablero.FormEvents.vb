@@ -9,7 +9,7 @@ Partial Public Class Tablero
     ''' Get a DataTable from a SQL statement
     ''' </summary>
     ''' <param name="SQL">is the SQL statement to execute</param>
-    Protected Friend Function GetDataTable2(ByVal SQL As String, Optional ByVal ShowError As Boolean = True) As DataTable
+    Protected Friend Function GetDataTableFromSql(ByVal SQL As String, Optional ByVal ShowError As Boolean = True) As DataTable
         Try
             'Use a DataSet to get the Datatable
             Using DA As New OleDb.OleDbDataAdapter(SQL, Language.LastConnectionString)
@@ -138,7 +138,7 @@ Partial Public Class Tablero
                             MsgBox(My.Resources.Text.FORM_LOAD_BACKUP_RESTORE, MsgBoxStyle.Information)
                         Else
                             StatusMessage(My.Resources.Text.STATUS_LASTBACKUP_NOTFOUND)
-                            SplashScreenLD.Close2()
+                            SplashScreenLD.CloseFromAnyThread()
                             Do While (MsgBox(My.Resources.Text.FORM_LOAD_BACKUP_ERROR, MsgBoxStyle.Question Or MsgBoxStyle.YesNo) = MsgBoxResult.Yes)
                                 Msg.Text = My.Resources.Text.STATUS_DONWLOADING
                                 Msg.Show(Me)
@@ -160,8 +160,8 @@ Partial Public Class Tablero
                                 End With
                                 StatusMessage(My.Resources.Text.STATUS_DOWNLOAD_SUCCESS)
                                 Dim FILE_NAME As String = Path & "Download\" & DataBaseName.Substring(0, DataBaseName.LastIndexOf(".")) & ".zip", TARGET_DIRECTORY As String = Path & "Download"
-                                Using Zip1 As ZipFile = ZipFile.Read(FILE_NAME)
-                                    For Each Entry As ZipEntry In Zip1
+                                Using Archive As ZipFile = ZipFile.Read(FILE_NAME)
+                                    For Each Entry As ZipEntry In Archive
                                         Entry.Extract(TARGET_DIRECTORY, ExtractExistingFileAction.OverwriteSilently)
                                         My.Application.DoEvents()
                                     Next
@@ -221,7 +221,7 @@ Partial Public Class Tablero
             MenuCollapse()
             BtnLink.Visible = (My.Settings.LastLink <> Nothing)
             Randomize()
-            SplashScreenLD.Close2()
+            SplashScreenLD.CloseFromAnyThread()
             Me.WindowState = FormWindowState.Maximized
             ShowHoroscope()
             StatusMessage(LblHoroscope.Text)
@@ -367,10 +367,10 @@ Partial Public Class Tablero
                             If PosX < PbMonton.Location.X Then PosX = PbMonton.Location.X
                             .Location = New Point(PosX, PosY)
                             My.Application.DoEvents()
-                            Sleep2(15)
+                            ScaledSleep(15)
                         Next
                         .Location = New Point(PbMonton.Location.X, PbMonton.Location.Y)
-                        Sleep2(5)
+                        ScaledSleep(5)
                         .Visible = False
                     End With
                     .Location = New Point(PosicionPadre.X, PosicionPadre.Y)
@@ -396,17 +396,17 @@ Partial Public Class Tablero
                     If PosX < PbMonton.Location.X Then PosX = PbMonton.Location.X
                     .Location = New Point(PosX, PosY)
                     My.Application.DoEvents()
-                    Sleep2(15)
+                    ScaledSleep(15)
                 Next
                 .Location = New Point(PbMonton.Location.X, PbMonton.Location.Y)
                 .BringToFront()
-                Sleep2(5)
+                ScaledSleep(5)
             End With
             MovementEffect = False
         End If
     End Sub
 
-    Private Sub Sleep2(ByVal Miliseconds As Integer)
+    Private Sub ScaledSleep(ByVal Miliseconds As Integer)
         Dim MiliSecondsCPU As Integer = Miliseconds
         If ClockSpeed < BaseSpeed Then
             Miliseconds = ClockSpeed * Miliseconds / BaseSpeed

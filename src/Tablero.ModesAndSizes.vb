@@ -33,12 +33,12 @@ Partial Public Class Tablero
             Dim row As DataRow = GetData.NewRow
             ' Positions are 1-based, so card i reads POSICION i + 1. Doubling "]" keeps the spread
             ' name inside the bracketed table name. Rows(0) needs a row for every position.
-            dtDatosCarta = GetDataTable2("SELECT REPRESENTA, EXPLICACION FROM [T" & If(Spread, "").Replace("]", "]]") & "] WHERE POSICION =" & i + 1, True)
+            dtDatosCarta = GetDataTableFromSql("SELECT REPRESENTA, EXPLICACION FROM [T" & If(Spread, "").Replace("]", "]]") & "] WHERE POSICION =" & i + 1, True)
             row("REPRESENTA") = dtDatosCarta.Rows(0).Item("REPRESENTA")
             row("EXPLICACION") = dtDatosCarta.Rows(0).Item("EXPLICACION")
             dtDatosCarta.Dispose()
             ' Deck IDs sit two above the card's Tag, so Tag 0 reads ID 2.
-            dtDatosCarta = GetDataTable2(String.Format("SELECT ARCANO, SIGNIFICADO FROM [C{0}] WHERE ID ={1}", If(DeckOfCardsName, "").Replace("]", "]]"), ImgCards(i).Tag + 2), True)
+            dtDatosCarta = GetDataTableFromSql(String.Format("SELECT ARCANO, SIGNIFICADO FROM [C{0}] WHERE ID ={1}", If(DeckOfCardsName, "").Replace("]", "]]"), ImgCards(i).Tag + 2), True)
             row("ARCANO") = dtDatosCarta.Rows(0).Item("ARCANO")
             row("SIGNIFICADO") = dtDatosCarta.Rows(0).Item("SIGNIFICADO")
             dtDatosCarta.Dispose()

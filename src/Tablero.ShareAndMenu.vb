@@ -378,7 +378,7 @@ Partial Public Class Tablero
         End If
 
         ' Guarda el archivo por si el usuario cancela la selección del monton y la carga de la tirada
-        Dim Filename As String = SaveFile(Nothing)
+        Dim KeptFile As String = SaveFile(Nothing)
 
         TabletClear()
         StatusMessage(My.Resources.Text.HTML_SETOFCARD_TEXT & " " & NewSpread)
@@ -386,7 +386,7 @@ Partial Public Class Tablero
             RestoreMark()
             ' Reloads the file saved above, so cancelling the pile choice leaves the board as it
             ' was.
-            LoadFile(Filename)
+            LoadFile(KeptFile)
             BtnSpread.Enabled = True
 
             Exit Sub

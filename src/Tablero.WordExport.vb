@@ -17,9 +17,9 @@ Partial Public Class Tablero
                 Dim Body As New W.Body()
                 Main.Document = New W.Document(Body)
                 Body.Append(DocParagraph(String.Format("{0} {1} {2} {3}", My.Resources.Text.HTML_SETOFCARD_TEXT, StrConv(Spread, VbStrConv.ProperCase), My.Resources.Text.HTML_USING_TEXT, StrConv(DeckOfCardsName, VbStrConv.ProperCase)), 36), DocParagraph(MyDateTimeFormat()))
-                Using DS As DataTable = Me.GetData
+                Using ReadingTable As DataTable = Me.GetData
                     Dim Contador As Integer = 1
-                    For Each Row As DataRow In DS.Rows
+                    For Each Row As DataRow In ReadingTable.Rows
                         Dim Atrib() As String = ProcessText(Row, Contador)
                         Dim Picture As ImagePart = Main.AddImagePart(ImagePartType.Png)
                         Using MS As New IO.MemoryStream(CType(Row("IMAGEN"), Byte()))

@@ -110,9 +110,9 @@ Public Class Data
             strTemp = DirectCast(Value, String)
         ElseIf type = TxiTypes.Image Then
             strTemp = DirectCast(Value, String)
-            Dim strTmp As Byte() = Convert.FromBase64String(strTemp)
+            Dim Bytes As Byte() = Convert.FromBase64String(strTemp)
             ' The Base64 text is decoded to bytes and those bytes are read as UTF-8 text.
-            strTemp = System.Text.Encoding.UTF8.GetString(strTmp)
+            strTemp = System.Text.Encoding.UTF8.GetString(Bytes)
         ElseIf type = TxiTypes.Number Then
             strTemp = CLng(Value).ToString
         ElseIf type = TxiTypes.Dates Then
@@ -402,7 +402,7 @@ Public Class Table
         _Rows(0).Value(Size) = New Column(ColunmName.Trim, ColumnType)
     End Sub
     'Adds the columns information. Name and Type are required
-    Public Sub AddColumns2(ByVal InLineColumns As String)
+    Public Sub AddCommaSeparatedColumns(ByVal InLineColumns As String)
         InLineColumns = InLineColumns.Trim
         Dim Fields() As String = InLineColumns.Trim.Split(",")
         For index As Integer = 0 To Fields.Length - 1

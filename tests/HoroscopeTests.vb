@@ -15,12 +15,12 @@ Public Class HoroscopeTests
     Public Sub MajorArcanumGivesSignOrPlanet()
         Dim h As New Horoscope
         Assert.Equal({"Aries"}, h.Sign(4))
-        Assert.Empty(h.Sign2(4))
+        Assert.Empty(h.PlanetOrElement(4))
         Assert.Empty(h.Sign(1))
-        Assert.Equal({"Mercurio"}, h.Sign2(1))
+        Assert.Equal({"Mercurio"}, h.PlanetOrElement(1))
         ' The back of the deck has none.
         Assert.Empty(h.Sign(-1))
-        Assert.Empty(h.Sign2(-1))
+        Assert.Empty(h.PlanetOrElement(-1))
     End Sub
 
 End Class
