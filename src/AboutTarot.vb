@@ -11,7 +11,7 @@ Public NotInheritable Class AboutTarot
         Me.Text = String.Format("Acerca de {0}", ApplicationTitle)
         ' Inicializar todo el texto mostrado en cuadro de diálogo AboutBox.
         Me.LabelProductName.Text = My.Application.Info.ProductName
-        Me.LabelVersion.Text = "Versión: " & CType(Tablero.Version.ToString, String)
+        Me.LabelVersion.Text = "Versión: " & Tablero.Version
         ' The year comes from the clock at run time.
         Me.LabelCopyRight.Text = My.Application.Info.Copyright & " - " & Convert.ToString(Year(Date.Now))
         Me.LabelCompanyName.Text = My.Application.Info.CompanyName

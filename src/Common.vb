@@ -344,7 +344,7 @@ Module Common
         Private _EmailUserName As String = "apps@mail.example"
         Private _EmailPassWord As String = "YOUR_EMAIL_PASSWORD"
         Private _EmailSmtp As String = "smtp.gmail.com"
-        Private _EmailPort As String = CStr(995)
+        Private _EmailPort As String = "995"
         Private _BuyLink As String = "https://www.paypal.com/cgi-bin/webscr?cmd=_s-xclick&hosted_button_id=YOUR_BUTTON_ID"
         Private _HelpFolder As String = "/software/help"
 
@@ -466,8 +466,8 @@ Module Common
         Dim cont As Integer = 0
 
         'transforma la imagen a escala de grises
-        Dim ImgOne As Bitmap = ImageGrayScale(CType(BitMapOne, Bitmap))
-        Dim ImgTwo As Bitmap = ImageGrayScale(CType(BitMapTwo, Bitmap))
+        Dim ImgOne As Bitmap = ImageGrayScale(BitMapOne)
+        Dim ImgTwo As Bitmap = ImageGrayScale(BitMapTwo)
 
         'compara uno por uno sus pixeles
 

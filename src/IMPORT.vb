@@ -11,7 +11,7 @@ Public Class Import
     Private Sub BtnCards_Click(sender As Object, e As EventArgs) Handles BtnCards.Click
         'OBTENER ARCHIVOS
         Dim CardsSelector as New OpenFileDialog With {.Title = My.Resources.TEXT.IMPORT_TITLE_FRONTCARD, .Filter = My.Resources.TEXT.IMPORT_FILTER, .AddExtension = True, .Multiselect = True}
-        Dim bl = CardsSelector.ShowDialog
+        CardsSelector.ShowDialog()
         Dim FileCount = CardsSelector.FileNames.Count
         'SI NO SELECCIONO NINGUNO, SALIR DE LA RUTINA
         If FileCount = 0 Then Exit Sub
@@ -28,7 +28,7 @@ Public Class Import
             If AddCard(Item) Then Counter += 1
             ' Shows progress as a rounded percentage. For example, file 3 of 22 gives 300/22 =
             ' 13.6, which is shown as 14 %.
-            LblMessage.Text = $"{CInt(i * CInt(100) / CInt(CardsSelector.FileNames.Count))} %"
+            LblMessage.Text = $"{CInt(i * 100 / CardsSelector.FileNames.Count)} %"
             i += 1
         Next Item
         LblMessage.Text = CStr(LblMessage.Tag) 'RECUPERAR EL ULTIMO TEXTO
@@ -133,9 +133,9 @@ Public Class Import
                 'CARGAR LA IMAGEN
                 rw.Item("IMAGEN") = Common.ConvertToByteArray(Card.Image)
                 'SI NO SE GUARDAN LAS DEFINICIONES PREDETERMINADAS
-                If CInt(chkDefaulDefinition.CheckState) = 0 Then rw.Item("SIGNIFICADO") = Nothing
+                If chkDefaulDefinition.CheckState = CheckState.Unchecked Then rw.Item("SIGNIFICADO") = Nothing
                 If NewRow Then dt.Rows.Add(rw)
-                LblMessage.Text = CStr(CInt((RowCount * 100) / PnlImages.Controls.Count)) & " %"
+                LblMessage.Text = CInt((RowCount * 100) / PnlImages.Controls.Count) & " %"
                 RowCount += 1
                 ' DoEvents lets the progress label repaint during the loop.
                 My.Application.DoEvents()
@@ -166,7 +166,7 @@ Public Class Import
 
     Private Sub BtnBackCard_Click(sender As Object, e As EventArgs) Handles BtnBackCard.Click
         Dim BackSelector As New OpenFileDialog With {.Title = My.Resources.TEXT.IMPORT_TITLE_BACKCARD, .Filter = My.Resources.TEXT.IMPORT_FILTER, .AddExtension = True, .Multiselect = False}
-        Dim bl = BackSelector.ShowDialog
+        BackSelector.ShowDialog()
         If BackSelector.FileNames.Count = 0 Then
             BtnBackCard.Focus()
             Exit Sub

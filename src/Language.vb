@@ -91,27 +91,27 @@ Module Language 'Variables Globales del proyecto
             Thread.CurrentThread.CurrentCulture = Ci
             My.Resources.Text.Culture = Ci
 
-            Dim c1 As ComponentModel.ComponentResourceManager = New ComponentModel.ComponentResourceManager(Frm.GetType())
-            c1.ApplyResources(Frm, "$this", Ci)
+            Dim FormResources As New ComponentModel.ComponentResourceManager(Frm.GetType())
+            FormResources.ApplyResources(Frm, "$this", Ci)
 
             Dim ListControl As List(Of Control) = GetListControls(Frm)
             For Each ctr As Control In ListControl
-                c1.ApplyResources(ctr, ctr.Name, Ci)
+                FormResources.ApplyResources(ctr, ctr.Name, Ci)
                 If TypeOf ctr Is MenuStrip Then
                     Dim ListMenuItems As List(Of ToolStripMenuItem) = GetListMenuItems(ctr)
                     For Each MenuPrincipal In ListMenuItems
-                        c1.ApplyResources(MenuPrincipal, MenuPrincipal.Name, Ci)
+                        FormResources.ApplyResources(MenuPrincipal, MenuPrincipal.Name, Ci)
                         If MenuPrincipal.DropDownItems.Count > 0 Then
                             Dim MenuItems As List(Of ToolStripItem) = GetListStripItem(MenuPrincipal)
                             For Each Menu In MenuItems
-                                c1.ApplyResources(Menu, Menu.Name, Ci)
+                                FormResources.ApplyResources(Menu, Menu.Name, Ci)
                             Next
                         End If
                     Next
                 End If
                 If Not IsNothing(ToolTip) Then
                     ' Controls with no ".ToolTip" entry get Nothing as their tooltip text.
-                    Dim s As String = c1.GetString(ctr.Name & ".ToolTip", Ci)
+                    Dim s As String = FormResources.GetString(ctr.Name & ".ToolTip", Ci)
                     ToolTip.SetToolTip(ctr, s)
                 End If
 

@@ -13,7 +13,7 @@ Public NotInheritable Class SplashScreenLD
             ApplicationTitle.Text = System.IO.Path.GetFileNameWithoutExtension(My.Application.Info.AssemblyName)
         End If
 
-        Version.Text = Tablero.Version.ToString()
+        Version.Text = Tablero.Version
 
         Copyright.Text = String.Format("{0} - {1}.", My.Application.Info.Copyright, Convert.ToString(Year(Date.Now)))
     End Sub

@@ -462,7 +462,7 @@ Partial Public Class Tablero
 
     Private Function ProcessText(ByVal Row As DataRow, ByVal Pos As Integer) As String()
         ' For example, Pos 3 with REPRESENTA "Pasado" gives "3 - Pasado".
-        Dim Temp1 As String = CStr(Pos & " - " & Row("REPRESENTA"))
+        Dim Temp1 As String = Pos & " - " & Row("REPRESENTA")
         ' Text containing both < and > is not copied into the page. The title falls back to the
         ' generic position text and the explanation is dropped.
         If Temp1.Contains("<") And Temp1.Contains(">") Then

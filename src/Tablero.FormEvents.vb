@@ -333,7 +333,7 @@ Partial Public Class Tablero
         BtnSave.Visible = Show
         BtnSaveAs.Visible = Show
 
-        If Mode = 0 Then SetMark(BtnSpread)
+        If Mode = Modes.Run Then SetMark(BtnSpread)
     End Sub
 
     Private Sub BtnCalcLocation()
@@ -410,7 +410,7 @@ Partial Public Class Tablero
         Dim MiliSecondsCPU As Integer = Miliseconds
         If ClockSpeed < BaseSpeed Then
             Miliseconds = ClockSpeed * Miliseconds / BaseSpeed
-            MiliSecondsCPU = Int(0.00016655562958027982 * ClockSpeed * Miliseconds)
+            MiliSecondsCPU = Int(1 / BaseSpeed * ClockSpeed * Miliseconds)
             If MiliSecondsCPU = Nothing Then Exit Sub
         End If
         Threading.Thread.Sleep(MiliSecondsCPU)

@@ -55,15 +55,13 @@ Partial Public Class Tablero
     ''' and an empty name gives False.
     ''' </summary>
     Protected Friend Shared Function IsSetOfCards(ByVal TableName As String)
-        Dim Resul = (Mid(TableName, 1, 1) = "T")
-        Return Resul
+        Return Mid(TableName, 1, 1) = "T"
     End Function
     ''' <summary>
     ''' Like IsSetOfCards, but the name must start with an uppercase "C".
     ''' </summary>
     Protected Friend Shared Function IsDeckOfCards(ByVal TableName As String) As Boolean
-        Dim Resul = (Mid(TableName, 1, 1) = "C")
-        Return Resul
+        Return Mid(TableName, 1, 1) = "C"
     End Function
     ''' <summary>
     ''' The comparison ignores case under LastCulture, and a null or empty value is never

@@ -14,7 +14,7 @@ Partial Public Class Tablero
 
     Protected Friend Sub ChangeLanguage(ByVal LanguageCode As String) ' solicita el cambio del idioma a LanguageCode
 
-        Dim Culture As New System.Globalization.CultureInfo(CType(LanguageCode, String))
+        Dim Culture As New System.Globalization.CultureInfo(LanguageCode)
 
         StatusMessage(My.Resources.Text.STATUS_CHANGING_CULTURE & " " & Culture.ToString)
 
@@ -24,7 +24,7 @@ Partial Public Class Tablero
 
         If Language.ChangeLocaleCultureRunTime(Me, Culture, ToolTip1, True) = True Then
 
-            My.Settings.Language = CType(LanguageCode, String)
+            My.Settings.Language = LanguageCode
             My.Settings.Save()
             Me.ChangeBack()
 
@@ -216,7 +216,7 @@ Partial Public Class Tablero
 
             ' primero obtenemos el path del temporal y se crea el archivo que queremos enviar
             FileEmail = My.Computer.FileSystem.SpecialDirectories.Temp & "\" &
-                   String.Format("Ludus-{0}-{1}.html", CType(Now.ToShortDateString.Replace("/", ""), String), CType(Now.ToShortTimeString.Replace(":", ""), String))
+                   String.Format("Ludus-{0}-{1}.html", Now.ToShortDateString.Replace("/", ""), Now.ToShortTimeString.Replace(":", ""))
 
             If Not SaveSpreadAs(FileEmail) Then
                 StatusMessage(String.Format(My.Resources.Text.SAVING_ERROR, ""))
