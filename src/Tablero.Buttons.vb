@@ -1,6 +1,4 @@
 Partial Public Class Tablero
-    Inherits System.Windows.Forms.Form
-
     ' ---------------------
     ' Variables del juego 
     ' --------------------- 

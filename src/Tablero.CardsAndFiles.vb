@@ -2,8 +2,6 @@ Option Explicit On
 Option Infer Off
 
 Partial Public Class Tablero
-    Inherits Form
-
 #Region "DECLARACION VARIABLES"
 #End Region
 

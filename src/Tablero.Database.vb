@@ -5,8 +5,6 @@ Imports System.IO
 '''   TABLERO CLASE PRINCIPAL
 ''' </summary>
 Partial Public Class Tablero
-    Inherits System.Windows.Forms.Form
-
 
 #Region "FUNCIONES GENERALES"
 

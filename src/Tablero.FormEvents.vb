@@ -1,8 +1,6 @@
 Imports Ionic.Zip
 
 Partial Public Class Tablero
-    Inherits System.Windows.Forms.Form
-
     Private Const BaseSpeed As Integer = 6004   'My speed
 
     ''' <summary>

@@ -3,8 +3,6 @@ Imports System.Data.SqlClient
 Imports Tarot_3.Common
 
 Partial Public Class Tablero
-    Inherits System.Windows.Forms.Form
-
     Public Enum Modes
         Run
         Design

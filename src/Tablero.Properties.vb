@@ -1,8 +1,6 @@
 Imports System.ComponentModel, System.Data.OleDb
 
 Partial Public Class Tablero
-    Inherits Form
-
     Private Property InitialLocation As Point
     Private Property Percent As Integer
 

@@ -6,8 +6,6 @@ Imports System.Net.Mail
 #End Region
 
 Partial Public Class Tablero
-    Inherits System.Windows.Forms.Form
-
 #Region " Programa "
 
 #Region " General "

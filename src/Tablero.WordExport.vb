@@ -4,8 +4,6 @@ Imports DocumentFormat.OpenXml.Packaging
 Imports W = DocumentFormat.OpenXml.Wordprocessing
 
 Partial Public Class Tablero
-    Inherits Form
-
     ''' <summary>
     ''' Writes the reading as a Word document: the same title, date, position texts, card names,
     ''' meanings and pictures as MakeFileHtml, sized like the pile.
