@@ -75,8 +75,7 @@ Public Class Data
     Private Function IdType(ByVal type As TxiTypes) As UInteger
         ' Indexes the values array by the enum's numeric value, so it matches only while the
         ' members are numbered 0, 1, 2 in order.
-        Dim intTemp As UInteger = [Enum].GetValues(GetType(TxiTypes))(type)
-        Return intTemp
+        Return [Enum].GetValues(GetType(TxiTypes))(type)
     End Function
 
     Private Function EncodeData(ByVal Value As Object, type As TxiTypes) As Data
@@ -395,11 +394,11 @@ Public Class Table
     End Function
     'Adds a new column to the table. 
     'The table must be empty
-    Public Sub AddColumn(ByVal ColunmName As String, Optional ColumnType As TxiTypes = TxiTypes.Text)
+    Public Sub AddColumn(ByVal ColumnName As String, Optional ColumnType As TxiTypes = TxiTypes.Text)
         Dim Size As Long = ColumnsCount
         ' Only row zero is resized; rows already added keep their old length.
         ReDim Preserve _Rows(0).Value(Size)
-        _Rows(0).Value(Size) = New Column(ColunmName.Trim, ColumnType)
+        _Rows(0).Value(Size) = New Column(ColumnName.Trim, ColumnType)
     End Sub
     'Adds the columns information. Name and Type are required
     Public Sub AddCommaSeparatedColumns(ByVal InLineColumns As String)
@@ -645,7 +644,7 @@ Public Class TXI
                 ' Data lines must follow a TABLE line, since table is Nothing until one is read.
                 ' Every cell comes back as a String whatever the column type; a byte array saved
                 ' as Base64 stays Base64 text.
-                table.AddRow(lines(index).Split(CChar(_Separator)))
+                table.AddRow(lines(index).Split(_Separator))
             End If
         Next
         'clean up the temp storage structure
