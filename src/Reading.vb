@@ -1,6 +1,6 @@
 Public Class Reading
     Private Saved As Boolean = False
-    Private ChangeImage As Boolean = False
+    Private ImageChanged As Boolean = False
     ''' <summary>
     ''' Shared, so one value serves every Reading instance.
     ''' </summary>
@@ -219,9 +219,9 @@ Public Class Reading
         Saved = Tablero.SaveData(DirectCast(CartaBindingSource.DataSource, DataTable)) <> -1
 
         ' The deck is reloaded only when the save succeeded and at least one image loaded.
-        If Saved And ChangeImage Then
+        If Saved And ImageChanged Then
             Tablero.ChangeCardsDeck(Nothing)
-            ChangeImage = False
+            ImageChanged = False
         End If
     End Sub
 
@@ -274,7 +274,7 @@ Public Class Reading
                 PbCard.Image = TempImage.Clone
                 PbCard.DataBindings("Image").WriteValue() ' Mono pushes a PictureBox's Image into its row only when asked
                 TempImage.Dispose()
-                ChangeImage = True
+                ImageChanged = True
             Catch ex As Exception
                 ErrorImage = True
                 ErrorLog(ex)

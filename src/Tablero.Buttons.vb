@@ -322,7 +322,7 @@ Partial Public Class Tablero
         ' Validar que el juego de cartas exista, en caso de
         ' que no exista en el dispositivo, Advertencia en la descarga
 
-        IsDesign()
+        WarnIfUnsavedDesign()
 
         SetMark(sender)
 

@@ -356,7 +356,7 @@ Partial Public Class Tablero
 
     Private Sub BtnSpread_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnSpread.Click
 
-        IsDesign()
+        WarnIfUnsavedDesign()
 
         ' BtnSameSpread reaches this handler too. The mark then goes on BtnSpread, the selection
         ' dialog is skipped and the current Spread is loaded again.
@@ -426,7 +426,7 @@ Partial Public Class Tablero
     End Function
 
 #End Region
-    Private Sub IsDesign()
+    Private Sub WarnIfUnsavedDesign()
         ' This only shows a status message. The spread change goes on.
         If Mode = Modes.Design And ImgCards.Any And Not Saved Then
             StatusMessage(My.Resources.Text.DESIGN_ALREADY)
